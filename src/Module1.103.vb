@@ -10,6 +10,7 @@ Partial Module Module1
         Try
             ' c starts at 1 and is stepped once per pass, so it always equals a. That makes Btn2_n
             ' show entry n of the WThk arrays.
+            Dim a As Integer
             c = 1
             ' The WThk, WThk2, WThk3 and WThk4 arrays are read from index 1 to WThkQty, so each
             ' must reach at least that index. When WThkQty is below 1 the loop does not run, but

@@ -4,7 +4,7 @@ Imports System.IO
 ''' Calculations share state through these public fields. PwalCalculate must run before
 ''' FindNearestSchedule, which reads PwalThick3.
 ''' </summary>
-Module Module1
+Partial Module Module1
 
     Public A As String
     Public DesignPressureForCalc As Object
@@ -16,7 +16,6 @@ Module Module1
     Public LinesPwal As Object
     Public xxc As Object
     Public SelectedSchedule As String
-    Public Material As String
     Public TempPressQty As Object
     Public PressureRange As String
     Public TempLowerToCurrent As String
@@ -27,31 +26,17 @@ Module Module1
     Public PwalThick2 As String
     Public PwalThick3 As String
     Public AllowableStress As String
-    Public MillTolerance As String
     Public Msg As String
-    Public CorrosionAllowance As Object
-    Public DesignPressure As Object
     Public TempSign As String
-    Public DesTemp As Single
     Public CalcDestemp As Single
     Public dia As Single
     Public Any_x As Object
     Public TempString As String
     Public Units As String
-    Public ASMEClass As String
     Public ColCount As Object
     Public something As String
     Public something2() As String
     Public c As Object
-    Public ActiveTab As String
-    Public ActiveSub As String
-    Public MainSize As Integer
-    Public Ptem_Temp() As Object
-    Public Ptem_Press() As Object
-    Public PwallCyviBex(,) As String
-    Public iSch() As String
-    Public TempPress(,) As String
-    Public ActiveDba(,,) As String
 
     'Pressure Wall Calculation Module
 

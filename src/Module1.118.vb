@@ -2,8 +2,6 @@ Imports VB = Microsoft.VisualBasic
 Imports System.Math
 Partial Module Module1
 
-    Public ActiveSub As String, MainSize As Integer, c As Object,
-        SmallSize As Integer, ActiveDba(,,) As String
 
 
     ''' <summary>

@@ -37,7 +37,7 @@ Partial Module Module1
     Public Sub CreateAppdataFolder()
         Try
             If Not Directory.Exists("C:\Users\" & UserName & "\AppData\LocalGate") Then
-                Directory.CreateDirectory("C:\Users\" & UserName & "\AppData\LocalGate")
+                Directory.CreateDirectory(("C:\Users\" & UserName & "\AppData\LocalGate").Replace("\", Path.DirectorySeparatorChar))
             End If
             LocalGate = "OK"
         Catch

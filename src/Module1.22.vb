@@ -7,54 +7,17 @@ Imports System.Drawing.Printing
 ''' Shared state for both fitting calculators. LoadSettingsVlsw and LoadSettingsWbol write the same
 ''' module fields, so loading one calculator replaces whatever the other one loaded.
 ''' </summary>
-Module Module1
+Partial Module Module1
 
     ''' <summary>
     ''' NPS and DN are unit labels, and only one of them is ever non-empty. Which one is set comes
     ''' from ListUnits when settings are loaded.
     ''' </summary>
-    Public NPS As String
-    Public DN As String
 
-    Public ShapeIndex As Integer
     ''' <summary>
     ''' Fields declared without a type are Object. Once loaded, they hold the Double that Val
     ''' returns, not an Integer or Single.
     ''' </summary>
-    Public NominalWeightIndex
-    Public Fluid As String
-    Public Flowrate
-    Public Material As String
-    Public MillTolerance As String
-    Public CorrosionAllowance
-    Public DesignPressure
-    Public AmbTemp As Single
-    Public DesTemp As Single
-    Public Length As Single
-    Public FullorEmpty As String
-    Public ASMEClass2 As String
-    Public InsThkIndex As Integer
-    Public InsThk2Index As Integer
-    Public ScheduleIndex As Integer
-    Public PipeReducedSize As String
-    Public PipeNominalBore As String
-    Public PipeNominalBore2 As String
-    Public PipeWallThk As String
-    Public ValveClass As String
-    Public Table As String
-    Public ASMEClassIndex As Integer
-    Public DinClass As String
-    Public APIRatingIndex As Integer
-    Public Rating As String
-    Public SmallSize As Integer
-    Public FaceIndex As Integer
-    Public ListUnits As String
-    Public ASMEClass As String
-    Public Face As String
-    Public Sch As String
-    Public ActiveTab As String
-    Public ActiveSub As String
-    Public MainSize As Integer
 
     ''' <summary>
     ''' Reads every setting for this calculator from the SettingsVlsw key under HKEY_CURRENT_USER.

@@ -5,50 +5,13 @@ Imports Microsoft.VisualBasic.PowerPacks
 ''' Module-level fields are shared across the whole program, so LoadSettingsNuts and
 ''' LoadSettingsBlnu overwrite the same fields and whichever ran last decides what the screens see.
 ''' </summary>
-Module Module1
+Partial Module Module1
 
 #Region "Public Variables"
-    Public NPS As String
-    Public DN As String
-    Public ShapeIndex As Integer
     ''' <summary>
     ''' NominalWeightIndex, Flowrate, CorrosionAllowance and DesignPressure are Object but are
     ''' loaded through Val, so after a load they hold a Double rather than a string.
     ''' </summary>
-    Public NominalWeightIndex As Object
-    Public Fluid As String
-    Public Flowrate As Object
-    Public Material As String
-    Public MillTolerance As String
-    Public CorrosionAllowance As Object
-    Public DesignPressure As Object
-    Public AmbTemp As Single
-    Public DesTemp As Single
-    Public Length As Single
-    Public FullorEmpty As String
-    Public ASMEClass2 As String
-    Public InsThkIndex As Integer
-    Public InsThk2Index As Integer
-    Public ScheduleIndex As Integer
-    Public PipeReducedSize As String
-    Public PipeNominalBore As String
-    Public PipeNominalBore2 As String
-    Public PipeWallThk As String
-    Public ValveClass As String
-    Public Table As String
-    Public ASMEClassIndex As Integer
-    Public DinClass As String
-    Public APIRatingIndex As Integer
-    Public Rating As String
-    Public SmallSize As Integer
-    Public FaceIndex As Integer
-    Public ListUnits As String
-    Public ASMEClass As String
-    Public Face As String
-    Public Sch As String
-    Public ActiveTab As String
-    Public ActiveSub As String
-    Public MainSize As Integer
 #End Region
 
 #Region "Settings"

@@ -2,56 +2,19 @@
 ''' Settings live here as shared globals for the calculation pages. Both load subs below overwrite
 ''' the same fields, so whichever ran last decides what a page sees.
 ''' </summary>
-Module Module1
+Partial Module Module1
 
-    Public NPS As String
-    Public DN As String
-    Public ShapeIndex As Integer
     ''' <summary>
     ''' This field is declared without a type, as are Flowrate, CorrosionAllowance and
     ''' DesignPressure, so each is an Object holding the Double returned by Val.
     ''' </summary>
-    Public NominalWeightIndex
-    Public Fluid As String
-    Public Flowrate
-    Public Material As String
-    Public MillTolerance As String
-    Public CorrosionAllowance
-    Public DesignPressure
-    Public AmbTemp As Single
-    Public DesTemp As Single
-    Public Length As Single
-    Public FullorEmpty As String
-    Public ASMEClass2 As String
-    Public InsThkIndex As Integer
-    Public InsThk2Index As Integer
-    Public ScheduleIndex As Integer
-
-    Public PipeReducedSize As String
-    Public PipeNominalBore As String
-    Public PipeNominalBore2 As String
-    Public PipeWallThk As String
-    Public ValveClass As String
-    Public Table As String
-
-    Public ASMEClassIndex As Integer
-    Public DinClass As String
-
-    Public APIRatingIndex As Integer
-    Public Rating As String
 
 
-    Public SmallSize As Integer
 
-    Public FaceIndex As Integer
 
-    Public ListUnits As String
-    Public ASMEClass As String
-    Public Face As String
-    Public Sch As String
-    Public ActiveTab As String
-    Public ActiveSub As String
-    Public MainSize As Integer
+
+
+
 
     ' settings Srrc and Srrd
     Public Sub LoadSettingsSrrc()

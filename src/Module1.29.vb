@@ -10,43 +10,20 @@ Imports System.Drawing.Drawing2D
 ''' under HKEY_CURRENT_USER. A field added here must be added to all four routines, or some screens
 ''' will not store it.
 ''' </summary>
-Module Module1
+Partial Module Module1
 
-    Public ShapeIndex As Integer
     ''' <summary>
     ''' This field has no type, so it is Object. The kind of registry value it is saved as depends
     ''' on whatever was last assigned to it.
     ''' </summary>
-    Public NominalWeightIndex
-    Public Fluid As String, Flowrate As Object, Material As String, MillTolerance As String
     ''' <summary>
     ''' Both fields have no type, so they are Object. Until something is assigned they are Nothing,
     ''' and saving a Nothing value fails as described in the save routines.
     ''' </summary>
-    Public CorrosionAllowance, DesignPressure
     ''' <summary>
     ''' In VB.NET the As clause applies to both names, so AmbTemp is a Single just like DesTemp.
     ''' </summary>
-    Public AmbTemp, DesTemp As Single
-    Public Length As Single
-    Public FullorEmpty As String
 
-    Public ASMEClass2 As String
-    Public InsThkIndex As Integer, InsThk2Index As Integer
-    Public PipeReducedSize As String
-    Public PipeNominalBore As String
-    Public PipeNominalBore2 As String
-    Public PipeWallThk As String
-    Public ValveClass As String
-    Public Table As String
-    Public DinClass As String
-    Public APIRatingIndex As Integer
-    Public Rating As String
-    Public SmallSize As Integer
-    Public ASMEClass As String
-    Public Face As String
-    Public Sch As String
-    Public MainSize As Integer
 
     ''' <summary>
     ''' Writes the current module fields to the SettingsFlap subkey. It saves whatever the fields

@@ -1,7 +1,6 @@
 Imports NorraNix.Module1
 Partial Module Module1
-    Public ListUnitsSign, ActiveTab, ActiveSub, WeightSign, ActivitySpecLong,
-    Inchsign, Title As String
+    Public ListUnitsSign As String
 #Region " Flange Headers "
 
 

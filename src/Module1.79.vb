@@ -4,6 +4,7 @@ Partial Module Module1
 
         Try
 
+            Dim a As Integer
             GetSubTab()
 
             c = 1

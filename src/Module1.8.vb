@@ -1,4 +1,4 @@
-Module Module1
+Partial Module Module1
     Public NPS As String
     Public DN As String
     Public ShapeIndex As Integer

@@ -594,7 +594,7 @@ Partial Module Module1
             LoadNetLicLicense()
             ' Check compares KeyCode with InputKeyCode. So LoadNetLicLicense must fill
             ' InputKeyCode and MakeKeyCode must run before Check.
-            MakeKeyCode()
+            MakeKeyCodeCyvibexPlus()
             Check()
             AdjudicateNetLic()
 
@@ -713,6 +713,9 @@ Partial Module Module1
 
         Try
 
+            ' UserName and the LocalGate folder are needed by the trial-date file.
+            GetUserName()
+            CreateAppdataFolder()
             LoadInsDat1()
             LoadInsDat2()
 
@@ -752,6 +755,8 @@ Partial Module Module1
             Else
                 frmCyvibex.Show()
             End If
+            ' Runs until the main window closes or the gate exits.
+            Application.Run()
 
         Catch ex As Exception
             ActiveSub = ActiveTab
@@ -767,7 +772,7 @@ Partial Module Module1
             ' The steps run in the same order as the network check: load InputKeyCode, build
             ' KeyCode, compare, then decide.
             LoadNormalLicense()
-            MakeKeyCode()
+            MakeKeyCodeCyvibexPlus()
             Check()
             AdjudicateNormalLicense()
 

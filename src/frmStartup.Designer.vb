@@ -1,0 +1,116 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmStartup
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.Button3 = New System.Windows.Forms.Button()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(20, 20)
+        Me.Label1.Size = New System.Drawing.Size(380, 40)
+        Me.Label1.Name = "Label1"
+        Me.Label1.TabIndex = 0
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(20, 70)
+        Me.Label2.Size = New System.Drawing.Size(380, 16)
+        Me.Label2.Name = "Label2"
+        Me.Label2.TabIndex = 1
+        Me.Label2.Text = "Licence key"
+        '
+        'TextBox1
+        '
+        Me.TextBox1.Location = New System.Drawing.Point(20, 90)
+        Me.TextBox1.Size = New System.Drawing.Size(380, 20)
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.TabIndex = 2
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(20, 116)
+        Me.Label3.Size = New System.Drawing.Size(380, 16)
+        Me.Label3.Name = "Label3"
+        Me.Label3.TabIndex = 3
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(20, 150)
+        Me.Button1.Size = New System.Drawing.Size(120, 28)
+        Me.Button1.Name = "Button1"
+        Me.Button1.TabIndex = 4
+        Me.Button1.Text = "Continue Trial"
+        '
+        'Button2
+        '
+        Me.Button2.Location = New System.Drawing.Point(150, 150)
+        Me.Button2.Size = New System.Drawing.Size(120, 28)
+        Me.Button2.Name = "Button2"
+        Me.Button2.TabIndex = 5
+        Me.Button2.Text = "Register"
+        '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(280, 150)
+        Me.Button3.Size = New System.Drawing.Size(120, 28)
+        Me.Button3.Name = "Button3"
+        Me.Button3.TabIndex = 6
+        Me.Button3.Text = "Exit"
+        '
+        'frmStartup
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(420, 195)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "NorraNix"
+        Me.Controls.Add(Me.Button3)
+        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label1)
+        Me.Name = "frmStartup"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+End Class
