@@ -85,7 +85,7 @@ Partial Module Module1
     End Sub
     Sub LoadTabListIndex()
         Try
-            TablistIndex = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TablistIndex", "")
+            TablistIndex = Val(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TablistIndex", ""))
         Catch
             ActiveSub = ActiveTab
             ErrorCatch()

@@ -46,7 +46,7 @@ Partial Module Module1
     End Sub
     Public Sub SaveInsDat2()
         Try
-            If System.IO.File.Exists("C:\Users\" & UserName & "\AppData\LocalGate\RegValue.set") Then Exit Sub
+            If System.IO.File.Exists(("C:\Users\" & UserName & "\AppData\LocalGate\RegValue.set").Replace("\", Path.DirectorySeparatorChar)) Then Exit Sub
             InsDat2 = InsDat1
             Dim fs As IO.StreamWriter
             fs = My.Computer.FileSystem.OpenTextFileWriter(("C:\Users\" & UserName & "\AppData\LocalGate\RegValue.set"), True)

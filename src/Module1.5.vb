@@ -152,10 +152,10 @@ Partial Module Module1
     Public Sub LoadSizeAndLocation()
         Try
             frmCyvibexTop = 0
-            frmCyvibexTop = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\SizeAndLocation", "Top", "")
-            frmCyvibexLeft = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\SizeAndLocation", "Left", "")
-            frmCyvibexWidth = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\SizeAndLocation", "Width", "")
-            frmCyvibexHeight = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\SizeAndLocation", "Height", "")
+            frmCyvibexTop = Val(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\SizeAndLocation", "Top", ""))
+            frmCyvibexLeft = Val(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\SizeAndLocation", "Left", ""))
+            frmCyvibexWidth = Val(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\SizeAndLocation", "Width", ""))
+            frmCyvibexHeight = Val(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\SizeAndLocation", "Height", ""))
             ' Top of 0 means no usable saved position, so the defaults are used and written back.
             ' A missing key gives Nothing, which also compares equal to 0.
             If frmCyvibexTop = 0 Then

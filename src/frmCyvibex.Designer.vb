@@ -653,30 +653,34 @@ Partial Class frmCyvibex
         '
         'ToolStripButton1
         '
-        Me.ToolStripButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
         Me.ToolStripButton1.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.ToolStripButton1.Name = "ToolStripButton1"
+        Me.ToolStripButton1.Text = "|◄"
+        Me.ToolStripButton1.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
         Me.ToolStripButton1.ToolTipText = "First"
         '
         'ToolStripButton2
         '
-        Me.ToolStripButton2.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
         Me.ToolStripButton2.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.ToolStripButton2.Name = "ToolStripButton2"
+        Me.ToolStripButton2.Text = "◄"
+        Me.ToolStripButton2.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
         Me.ToolStripButton2.ToolTipText = "Back"
         '
         'ToolStripButton3
         '
-        Me.ToolStripButton3.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
         Me.ToolStripButton3.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.ToolStripButton3.Name = "ToolStripButton3"
+        Me.ToolStripButton3.Text = "►"
+        Me.ToolStripButton3.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
         Me.ToolStripButton3.ToolTipText = "Forward"
         '
         'ToolStripButton4
         '
-        Me.ToolStripButton4.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
         Me.ToolStripButton4.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.ToolStripButton4.Name = "ToolStripButton4"
+        Me.ToolStripButton4.Text = "►|"
+        Me.ToolStripButton4.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
         Me.ToolStripButton4.ToolTipText = "Last"
         '
         'Combo1

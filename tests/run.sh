@@ -19,7 +19,7 @@ work=$(mktemp -d)
 ln -s "$root/src/DataBase" "$work/DataBase"
 ln -s "$root/src/DataBase" "$work/Database"
 cd "$work"
-HOME="$work" MONO_IOMAP=all timeout "${TEST_TIMEOUT:-1500}" xvfb-run -a -s "-screen 0 1400x1000x24" \
+HOME="$work" NORRANIX_WORK="$work" MONO_IOMAP=all timeout "${TEST_TIMEOUT:-1500}" xvfb-run -a -s "-screen 0 1400x1000x24" \
   mono "$runner" "$root/tests/NorraNix.Tests/bin/Debug/net48/NorraNix.Tests.dll" -parallel none -noshadow \
   -xml "$work/results.xml" 2>&1 | tee "$work/out.txt"
 rc=${PIPESTATUS[0]}
