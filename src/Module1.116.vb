@@ -46,16 +46,16 @@ Partial Module Module1
         Next
         ' Registry value names ignore case, so "TabList1" reads what SaveTablist wrote as
         ' "Tablist1".
-        TabListTab(1) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TabList1", "")
-        TabListTab(2) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TabList2", "")
-        TabListTab(3) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TabList3", "")
-        TabListTab(4) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TabList4", "")
-        TabListTab(5) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TabList5", "")
-        TabListTab(6) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TabList6", "")
-        TabListTab(7) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TabList7", "")
-        TabListTab(8) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TabList8", "")
-        TabListTab(9) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TabList9", "")
-        TabListTab(10) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "TabList10", "")
+        TabListTab(1) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "Tablist1", "")
+        TabListTab(2) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "Tablist2", "")
+        TabListTab(3) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "Tablist3", "")
+        TabListTab(4) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "Tablist4", "")
+        TabListTab(5) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "Tablist5", "")
+        TabListTab(6) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "Tablist6", "")
+        TabListTab(7) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "Tablist7", "")
+        TabListTab(8) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "Tablist8", "")
+        TabListTab(9) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "Tablist9", "")
+        TabListTab(10) = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\TabList", "Tablist10", "")
         ' The count is the number of filled slots before the first empty one. For example, slots 1
         ' to 3 filled and slot 4 empty gives 3. Entries after a gap are not counted.
         For a = 1 To 10

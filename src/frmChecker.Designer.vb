@@ -39,47 +39,47 @@ Partial Class frmChecker
         '
         'TimerUnits
         '
-        Me.TimerUnits.Interval = 500
+        Me.TimerUnits.Interval = 100
         '
         'TimerFaceType
         '
-        Me.TimerFaceType.Interval = 500
+        Me.TimerFaceType.Interval = 100
         '
         'TimerASMEClass
         '
-        Me.TimerASMEClass.Interval = 500
+        Me.TimerASMEClass.Interval = 100
         '
         'TimerAPIRating
         '
-        Me.TimerAPIRating.Interval = 500
+        Me.TimerAPIRating.Interval = 100
         '
         'TimerDINClass
         '
-        Me.TimerDINClass.Interval = 500
+        Me.TimerDINClass.Interval = 100
         '
         'TimerTableClass
         '
-        Me.TimerTableClass.Interval = 500
+        Me.TimerTableClass.Interval = 100
         '
         'TimerRating
         '
-        Me.TimerRating.Interval = 500
+        Me.TimerRating.Interval = 100
         '
         'TimerValveClass
         '
-        Me.TimerValveClass.Interval = 500
+        Me.TimerValveClass.Interval = 100
         '
         'TimerSchedule
         '
-        Me.TimerSchedule.Interval = 500
+        Me.TimerSchedule.Interval = 100
         '
         'TimerSize
         '
-        Me.TimerSize.Interval = 500
+        Me.TimerSize.Interval = 100
         '
         'TimerSmallSize
         '
-        Me.TimerSmallSize.Interval = 500
+        Me.TimerSmallSize.Interval = 100
         '
         'Label1
         '

@@ -217,9 +217,80 @@ Public Class frmCyvibex
         Btn6Selected()
     End Sub
 
+    ''' <summary>
+    ''' A button without a drop-down shows a typed value (flow rate, pressure, temperatures, corrosion
+    ''' allowance, distances, mill tolerance); a click asks for the new value in the page's units.
+    ''' </summary>
+    Private Sub ValueButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Btn2.Click, Btn3.Click, Btn4.Click, Btn5.Click, Btn6.Click
+        If sender.ShowDropDownArrow Then Exit Sub
+        ApplyTypedValue(sender.ToolTipText, InputBox(sender.ToolTipText & " (now " & sender.Text & ")", sender.ToolTipText, Val(sender.Text)))
+    End Sub
+
+    ''' <summary>
+    ''' Stores a typed value in the variable the page reads, converted from the units the button
+    ''' shows to the units it is kept in, then saves and redraws. An empty answer (or Cancel) keeps the
+    ''' value as it was.
+    ''' </summary>
+    Friend Sub ApplyTypedValue(ByVal Setting As String, ByVal Answer As String)
+        If Trim(Answer) = "" Then Exit Sub
+        Dim Value As Double = Val(Answer)
+        Select Case Setting
+            Case "Flow Rate" : Flowrate = If(Units = "Metric", Value / 0.0689475728, Value)
+            Case "Design Pressure" : DesignPressure = Value
+            Case "Ambient Temperature" : AmbTemp = Value
+            Case "Design Temperature" : DesTemp = Value
+            Case "Corrosion Allowance" : CorrosionAllowance = If(Units = "Metric", Value / 25.4, Value)
+            Case "Distance To Anchor", "Distance Between Anchors" : Length = Value
+            Case "Mill Tolerance" : MillTolerance = Value
+            Case Else : Exit Sub
+        End Select
+        SaveSettings()
+        Clicker()
+    End Sub
+
     Private Sub ToolStripButton9_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton9.Click
         If SettingsFormOpen Then Exit Sub
         SettingsFormOpen = True
         frmConfigs.Show()
+    End Sub
+
+    Private Sub ToolStripButton15_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton15.Click
+        If SearchFormOpen Then Exit Sub
+        SearchFormOpen = True
+        frmSearch.Show()
+    End Sub
+
+    ''' <summary>
+    ''' The Span pages' link to their parameters text, shown in the About window.
+    ''' </summary>
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        TextFilePath = IO.Path.Combine("DataBase", "Span", ActiveTab & ".txt")
+        If AboutFormOpen Then
+            LoadTextFile()
+            Exit Sub
+        End If
+        AboutFormOpen = True
+        frmAbout.Show()
+    End Sub
+
+    ''' <summary>
+    ''' The Maint combo runs the chosen routine and then shows "Maint" again.
+    ''' </summary>
+    Private Sub ToolStripComboBox6_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripComboBox6.SelectedIndexChanged
+        Select Case ToolStripComboBox6.Text
+            Case "ExportForAPPS" : ExportForAPPS()
+            Case "ExportForSAAS" : ExportForSAAS()
+            Case "LoadIcon" : LoadIcon()
+            Case "Load Dxf" : LoadDxf()
+            Case "View Database 1" : ViewDataBase1()
+            Case "View Database 2" : ViewDataBase2()
+            Case "View Database 3" : ViewDataBase3()
+            Case "Check Current Tab" : frmChecker.Show()
+            Case "Initialize for distribution" : InitializeforDistribution()
+            Case "Save Default Tabs" : AddDefaultSettings_Old()
+            Case "UploadUserFilePerl" : UploadUserFilePerl()
+            Case Else : Exit Sub
+        End Select
+        ToolStripComboBox6.Text = "Maint"
     End Sub
 End Class

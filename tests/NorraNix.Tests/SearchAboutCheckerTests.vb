@@ -1,0 +1,52 @@
+''' <summary>
+''' The search, About and checker windows, and the typed values of the calculator buttons.
+''' </summary>
+Public Class SearchAboutCheckerTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If SearchFormOpen Then Forms.frmSearch.Close()
+        CloseMainWindow()
+    End Sub
+
+    <Fact>
+    Public Sub SearchListsMatchingPagesAndOpensTheOneChosen()
+        Dim Main = StartMainWindow()
+        Main.ToolStripButton15.PerformClick()
+        Dim Search = Forms.frmSearch
+        Search.TextBox1.Text = "lap joint"
+        Assert.Equal(New Object() {"Lap Joint Flange"}, Search.ListBox1.Items.Cast(Of Object)().ToArray())
+        Search.ListBox1.SelectedIndex = 0
+        Assert.Equal("Flan6", ActiveTab)
+        Search.TextBox1.Text = "no such page"
+        Assert.Empty(Search.ListBox1.Items)
+    End Sub
+
+    <Fact>
+    Public Sub CheckerSizeStepWalksTheSizesAndStopsAtTheLast()
+        Dim Main = StartMainWindow()
+        ScrollThroughSize()
+        Dim Seen As New List(Of Integer)
+        Dim Checker = Forms.frmChecker
+        Dim Limit = Now.AddSeconds(30)
+        While Checker.TimerSize.Enabled And Now < Limit
+            Seen.Add(MainSize)
+            CheckFlan1()
+        End While
+        Assert.False(Checker.TimerSize.Enabled)
+        Assert.Equal(Enumerable.Range(MinMainSize, LineQtyDbase1 - MinMainSize + 1), Seen)
+    End Sub
+
+    <Fact>
+    Public Sub TypedValueIsStoredInThePagesUnitsAndAnEmptyAnswerKeepsIt()
+        Dim Main = StartMainWindow()
+        Units = "Metric"
+        CorrosionAllowance = 0.125
+        Main.ApplyTypedValue("Corrosion Allowance", "")
+        Assert.Equal(0.125, CorrosionAllowance)
+        Main.ApplyTypedValue("Corrosion Allowance", "6.35")
+        Assert.Equal(0.25, CorrosionAllowance, 6)
+        Main.ApplyTypedValue("Design Pressure", "12.5")
+        Assert.Equal(12.5, DesignPressure)
+    End Sub
+End Class
