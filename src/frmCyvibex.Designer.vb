@@ -334,6 +334,7 @@ Partial Class frmCyvibex
         'MenuStrip1
         '
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFlanges, Me.mnuFittings, Me.mnuGaskets, Me.mnuValves, Me.mnuLineBlanks, Me.mnuWeldedBranches, Me.mnuNuts, Me.mnuStrainers, Me.mnuPipe, Me.mnuSpacing, Me.mnuASMEComposite, Me.mnuSafeSpans, Me.mnuPipeFlexibility, Me.mnuWallThicknesCalculator, Me.mnuFlangeSafePressure, Me.mnuPipeSize, Me.ToolStripMenuItem2, Me.ToolStripTextBox3, Me.ToolStripMenuItem1, Me.ToolStripComboBox6})
+        Me.MenuStrip1.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.Flow
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.TabIndex = 0
@@ -504,7 +505,7 @@ Partial Class frmCyvibex
         '
         Me.mnuWeldedBranches.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.WeldedBranchesTab1, Me.WeldedBranchesTab2})
         Me.mnuWeldedBranches.Name = "mnuWeldedBranches"
-        Me.mnuWeldedBranches.Text = "Welded Branches"
+        Me.mnuWeldedBranches.Text = "Branches"
         '
         'WeldedBranchesTab1
         '
@@ -582,7 +583,7 @@ Partial Class frmCyvibex
         '
         Me.mnuSpacing.Name = "mnuSpacing"
         Me.mnuSpacing.Tag = "Gpas"
-        Me.mnuSpacing.Text = "Pipe Spacing"
+        Me.mnuSpacing.Text = "Spacing"
         '
         'mnuASMEComposite
         '
@@ -594,7 +595,7 @@ Partial Class frmCyvibex
         '
         Me.mnuSafeSpans.Name = "mnuSafeSpans"
         Me.mnuSafeSpans.Tag = "Span"
-        Me.mnuSafeSpans.Text = "Safe Spans"
+        Me.mnuSafeSpans.Text = "Spans"
         '
         'mnuPipeFlexibility
         '
@@ -628,9 +629,11 @@ Partial Class frmCyvibex
         '
         'ToolStripTextBox3
         '
+        Me.ToolStripTextBox3.AutoSize = False
         Me.ToolStripTextBox3.Name = "ToolStripTextBox3"
         Me.ToolStripTextBox3.ReadOnly = True
         Me.ToolStripTextBox3.Size = New System.Drawing.Size(30, 23)
+        Me.ToolStripTextBox3.TextBoxTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'ToolStripMenuItem1
         '
@@ -641,7 +644,7 @@ Partial Class frmCyvibex
         'ToolStripComboBox6
         '
         Me.ToolStripComboBox6.Name = "ToolStripComboBox6"
-        Me.ToolStripComboBox6.Size = New System.Drawing.Size(160, 23)
+        Me.ToolStripComboBox6.Size = New System.Drawing.Size(120, 23)
         Me.ToolStripComboBox6.Text = "Maint"
         '
         'StatusStrip1
@@ -1716,7 +1719,7 @@ Partial Class frmCyvibex
         Me.Label1.AutoSize = True
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
         Me.Label1.BackColor = System.Drawing.Color.Transparent
-        Me.Label1.Location = New System.Drawing.Point(12, 34)
+        Me.Label1.Location = New System.Drawing.Point(12, 58)
         Me.Label1.Name = "Label1"
         Me.Label1.TabIndex = 3
         '
@@ -1724,7 +1727,7 @@ Partial Class frmCyvibex
         '
         Me.Label2.AutoSize = True
         Me.Label2.BackColor = System.Drawing.Color.Transparent
-        Me.Label2.Location = New System.Drawing.Point(12, 54)
+        Me.Label2.Location = New System.Drawing.Point(12, 78)
         Me.Label2.Name = "Label2"
         Me.Label2.TabIndex = 4
         '
@@ -1732,7 +1735,7 @@ Partial Class frmCyvibex
         '
         Me.Label3.AutoSize = True
         Me.Label3.BackColor = System.Drawing.Color.Transparent
-        Me.Label3.Location = New System.Drawing.Point(12, 74)
+        Me.Label3.Location = New System.Drawing.Point(12, 98)
         Me.Label3.Name = "Label3"
         Me.Label3.TabIndex = 5
         '

@@ -56,14 +56,8 @@ Public Class frmCyvibex
     End Sub
 
     ' The drawing's scale and the labels' places follow the window size, so the page is drawn
-    ' again once a resize ends or the window is maximised or restored.
-    Private LastWindowState As FormWindowState = FormWindowState.Normal
-    Private Sub frmCyvibex_ResizeEnd(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ResizeEnd
-        If PageShown Then Clicker()
-    End Sub
+    ' again whenever the size changes (a drag, maximise or restore).
     Private Sub frmCyvibex_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.SizeChanged
-        If WindowState = LastWindowState Then Exit Sub
-        LastWindowState = WindowState
         If PageShown And WindowState <> FormWindowState.Minimized Then Clicker()
     End Sub
 

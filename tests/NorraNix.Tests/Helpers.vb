@@ -61,7 +61,8 @@ Friend Module Helpers
         Return Main
     End Function
 
+    ' Disposed rather than closed, so that the next test's window loads afresh.
     Public Sub CloseMainWindow()
-        If Forms.frmCyvibex.Visible Then Forms.frmCyvibex.Hide()
+        Forms.frmCyvibex.Dispose()
     End Sub
 End Module
