@@ -66,7 +66,7 @@ Partial Module Module1
         Try
             SubTab = "Nuts1a"
             TabbCount = 1
-            TabbQty = 1
+            TabbQty = 2
             MinMainSize = 3
             LowerLimit = 3
             ' HigherLimit takes MainSize before the clamp below, so it can exceed the row count.
@@ -105,8 +105,8 @@ Partial Module Module1
     Public Sub Nuts2()
         Try
             SubTab = "Nuts2"
-            TabbCount = 1
-            TabbQty = 1
+            TabbCount = 2
+            TabbQty = 2
             MinMainSize = 3
             LowerLimit = 3
             HigherLimit = MainSize

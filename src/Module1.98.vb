@@ -87,7 +87,7 @@ Partial Module Module1
 
             SubTab = "Srrb1a"
             TabbCount = 1
-            TabbQty = 2
+            TabbQty = 3
             MinMainSize = 3
             LowerLimit = 3
             ' This takes MainSize before the clamp below, so it can exceed the row count.
@@ -162,7 +162,7 @@ Partial Module Module1
         Try
             SubTab = "Srrb2a"
             TabbCount = 2
-            TabbQty = 2
+            TabbQty = 3
             MinMainSize = 3
             LowerLimit = 3
             HigherLimit = MainSize
@@ -226,7 +226,7 @@ Partial Module Module1
         Try
             SubTab = "Srrb3a"
             TabbCount = 3
-            TabbQty = 2
+            TabbQty = 3
             MinMainSize = 3
             LowerLimit = 3
             HigherLimit = MainSize
