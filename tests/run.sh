@@ -33,4 +33,6 @@ if [ -z "$total" ]; then
 fi
 passed=$((total - failed - skipped))
 echo "$passed passed, $((failed + errors)) failed"
-[ "$rc" -eq 0 ] && [ "$((failed + errors))" -eq 0 ]
+# The results are judged from the XML report: Mono may still time out finalizing the runner's
+# domain after the report is written (exit code $rc then).
+[ "$total" -gt 0 ] && [ "$((failed + errors))" -eq 0 ]
