@@ -134,15 +134,20 @@ Partial Module Module1
                 WeightFactor = 2.20462
                 WeightSign = "lb"
                 DataBaseName1 = "Reducers_Imperial_" & Sch
+                DataBaseName2 = "Pipe_Imperial_" & Sch
             Else
                 Inchsign = ""
                 WeightFactor = 1
                 WeightSign = "kg"
                 DataBaseName1 = "Reducers" & Sch
+                DataBaseName2 = "Pipe" & Sch
             End If
             DataFolder1 = "Ftbw"
+            DataFolder2 = "Pipe"
             Sensor1 = 3
+            Sensor2 = 4
             Call LoadDataBase1()
+            Call LoadDataBase2()
             If MainSize > LineQtyDbase1 Then
                 MainSize = LineQtyDbase1
                 Call SaveSettings()
