@@ -23,6 +23,19 @@ Public Class SearchAboutCheckerTests
     End Sub
 
     <Fact>
+    Public Sub SpanParametersLinkShowsThePagesTextInAbout()
+        Dim Main = StartMainWindow()
+        ActiveTab = "Span2" : Clicker()
+        Assert.True(Main.LinkLabel1.Visible)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(Main.LinkLabel1, {New LinkLabelLinkClickedEventArgs(Main.LinkLabel1.Links(0))})
+        Assert.True(AboutFormOpen)
+        Assert.Equal(IO.File.ReadAllText("DataBase/Span/Span2.txt").Trim(), Forms.frmAbout.TextBox5.Text.Trim())
+        Forms.frmAbout.Close()
+        Assert.False(AboutFormOpen)
+    End Sub
+
+    <Fact>
     Public Sub CheckerSizeStepWalksTheSizesAndStopsAtTheLast()
         Dim Main = StartMainWindow()
         ScrollThroughSize()
