@@ -403,6 +403,7 @@ Public Class frmConfigs
                 ' The wall-thickness values are converted only when the Piwt1 tab is active.
                 If ActiveTab = "Piwt1" Then
                     Convert_WT_Inch_to_Metric()
+                    SaveSettings()
                 End If
 
                 ' ActiveTab chooses which tab LoadSettings and SaveSettings work on. Each Fxly tab
@@ -438,6 +439,7 @@ Public Class frmConfigs
 
                 If ActiveTab = "Piwt1" Then
                     Convert_WT_Metric_to_Inch()
+                    SaveSettings()
                 End If
 
                 TempTab = ActiveTab
