@@ -32,6 +32,31 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub ContinueOpensTheMainWindowUntilItClosesAndClosingStoresItsPlaceAndPage()
+        FreshInstall()
+        Dim Ticks As Integer = 0
+        Dim Stepper As New Timer With {.Interval = 300}
+        AddHandler Stepper.Tick, Sub()
+                                     Ticks += 1
+                                     If Ticks = 1 Then Forms.frmStartup.Button1.PerformClick()
+                                     If Ticks = 3 Then
+                                         Forms.frmCyvibex.Left = 420
+                                         Forms.frmCyvibex.Combo1_Tab3.PerformClick()
+                                         Forms.frmCyvibex.Close()
+                                     End If
+                                     If Ticks = 20 Then Application.Exit()
+                                 End Sub
+        Stepper.Start()
+        Main()
+        Stepper.Dispose()
+        Assert.InRange(Ticks, 3, 19)
+        LoadSizeAndLocation()
+        Assert.Equal(420, CInt(frmCyvibexLeft))
+        ActiveTab = "" : LoadActiveTab()
+        Assert.Equal("Flan3", ActiveTab)
+    End Sub
+
+    <Fact>
     Public Sub KeysThatFailTheFormatOrTheCheckAreRefusedAndNotStored()
         FreshInstall()
         Dim Gate As New NorraNix.frmStartup
