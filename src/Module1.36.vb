@@ -234,6 +234,10 @@ Partial Module Module1
             If ActiveTab = "Vlfl7" Then Vlfl7()
             If ActiveTab = "Vlfl8" Then Vlfl8()
             If ActiveTab = "Pipe1" Then Pipe1()
+            ' Mono does not lay a strip out again when an item's width changes, so both strips
+            ' are laid out here, once the page routine has set their widths and visibility.
+            frmCyvibex.StatusStrip1.PerformLayout()
+            frmCyvibex.StatusStrip2.PerformLayout()
 
         Catch ex As Exception
             ' Stores the tab being opened in ActiveSub before ErrorCatch is called, so the failure

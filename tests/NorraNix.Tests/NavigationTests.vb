@@ -50,6 +50,18 @@ Public Class NavigationTests
     End Sub
 
     <Fact>
+    Public Sub StripIsLaidOutAgainAfterThePageWidensThePickerOrAButton()
+        Dim Main = StartMainWindow()
+        Main.GasketTab1.PerformClick()
+        Assert.Equal(400, Main.Combo1.Width)
+        Assert.True(Main.ToolStripButton3.Bounds.Left >= Main.Combo1.Bounds.Right)
+        Assert.True(Main.Btn1.Bounds.Left >= Main.ToolStripButton4.Bounds.Right)
+        ActiveTab = "Fxly1" : Clicker()
+        Assert.Equal(150, Main.Btn2.Bounds.Width)
+        Assert.True(Main.Btn3.Bounds.Left >= Main.Btn2.Bounds.Right)
+    End Sub
+
+    <Fact>
     Public Sub OptionItemChangesTheSettingAndThePage()
         Dim Main = StartMainWindow()
         Dim Item = Main.Btn2.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = "600#")
