@@ -65,6 +65,16 @@ Public Class BranchPipeTests
         Assert.True(Marks(3) And Marks(4) And Marks(6))
     End Sub
 
+    <Fact>
+    Public Sub SmallestXxsPipeLeavesABore()
+        Dim Main = StartMainWindow()
+        Open("Pipe1")
+        ItemSelected = 18 : Btn2Selected()   ' XXS
+        ItemSelected = 1 : Btn1Selected()    ' row 2 = 1/8"
+        Assert.StartsWith("1/8""NPS  Sch-XXS ", Main.Label1.Text)
+        Assert.True(Val(ActiveDba(1, MainSize, 6)) > 0)
+    End Sub
+
     ' Opens Piwt1 on 4" with its third wall (6.12 mm, Sch 80).
     Private Function OpenWall() As NorraNix.frmCyvibex
         Dim Main = StartMainWindow()

@@ -51,6 +51,21 @@ Public Class SearchAboutCheckerTests
     End Sub
 
     <Fact>
+    Public Sub ResetForDistributionReadsTheSectorsAndClearsTheirBackups()
+        StartMainWindow()
+        Assert.True(IO.File.Exists("Database/Gensets/Sectors.set"))
+        Dim Bak = "Database/Blnu/Test.bak"
+        IO.File.WriteAllText(Bak, "")
+        Try
+            KillBaks()
+            Assert.False(IO.File.Exists(Bak))
+            Assert.Equal(IO.Directory.GetDirectories("DataBase").Length - 1, SectorQty)
+        Finally
+            IO.File.Delete(Bak)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TypedValueIsStoredInThePagesUnitsAndAnEmptyAnswerKeepsIt()
         Dim Main = StartMainWindow()
         Units = "Metric"

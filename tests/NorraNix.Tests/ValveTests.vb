@@ -47,6 +47,22 @@ Public Class ValveTests
     End Sub
 
     <Fact>
+    Public Sub RowsForSizesAPageDoesNotMakeShowNotManufactured()
+        Dim Main = StartMainWindow()
+        ' 3/8" is the needle valve's first size; the gate valve page does not make it.
+        ActiveTab = "Vlsc5" : Clicker()
+        ItemSelected = 1 : Btn1Selected()
+        ActiveTab = "Vlsc1" : Clicker()
+        Assert.Equal("Not manufactured with the selected parameters", Main.Label2.Text)
+        ' 1/4" is Grtj1's first size; Grtj3 checks its DN column.
+        ActiveTab = "Grtj1" : Clicker()
+        ItemSelected = 1 : Btn1Selected()
+        Main.ToolStripButton4.PerformClick()
+        Assert.Equal("Grtj3", ActiveTab)
+        Assert.Equal("Not manufactured with the selected parameters", Main.Label2.Text)
+    End Sub
+
+    <Fact>
     Public Sub GetSubTabPicksTheValveDrawing()
         StartMainWindow()
         ' 300#: Vlfl1 switches at row 15 (NPS 5); Vlfl1 lists sizes from row 3.
