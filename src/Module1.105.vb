@@ -103,11 +103,11 @@ Partial Module Module1
             ' If Units is neither "Metric" nor "Imperial", Btn3 keeps its old text while the
             ' status label still changes.
             If Units = "Metric" Then
-                TempString = CStr(Flowrate * 0.0689475728)
+                TempString = CStr(Flowrate * FlowrateConverter)
                 ' Val reads only up to the first character it does not take as part of a number,
                 ' and it accepts only a period as the decimal point, so the text from CStr must
-                ' use a period. Math.Round rounds halves to even. A stored 1000 gives 68.9475728
-                ' and shows as 69.
+                ' use a period. Math.Round rounds halves to even. A stored 1000 gpm gives
+                ' 63.0901964 l/s and shows as 63.
                 frmCyvibex.Btn3.Text = CStr(Math.Round(Val(TempString))) + " " + FlowRateSign
             End If
             If Units = "Imperial" Then

@@ -220,7 +220,7 @@ Partial Module Module1
             frmCyvibex.Label3.Text = "Weight Long Option = " & TempString & " " & WeightSign
 
             'Create SId Notes
-            ActiveDba(1, MainSize, 14) = DN & ActiveDba(1, 12, ListCol) & ListUnitsSign & NPS
+            ActiveDba(1, MainSize, 14) = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS
 
             'Centre Notes
             frmCyvibex.Label6.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label6.Height - 8

@@ -229,7 +229,7 @@ Public Class frmCyvibex
         If Trim(Answer) = "" Then Exit Sub
         Dim Value As Double = Val(Answer)
         Select Case Setting
-            Case "Flow Rate" : Flowrate = If(Units = "Metric", Value / 0.0689475728, Value)
+            Case "Flow Rate" : Flowrate = If(Units = "Metric", Value / FlowrateConverter, Value)
             Case "Design Pressure" : DesignPressure = Value
             Case "Ambient Temperature" : AmbTemp = Value
             Case "Design Temperature" : DesTemp = Value

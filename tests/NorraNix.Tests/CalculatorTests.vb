@@ -46,6 +46,22 @@ Public Class CalculatorTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub FlowRateIsShownAndTypedInLitresPerSecondInMetricAndGallonsInImperial()
+        Dim Main = StartMainWindow()
+        Units = "Metric" : SaveConfigs() : LoadConfigs()
+        OpenWith("Psiz1", Sub() Flowrate = 1000)
+        Assert.Equal("63 l/s", Main.Btn3.Text)
+        Main.ApplyTypedValue("Flow Rate", "50")
+        Assert.Equal(50 / 0.0630901964, Flowrate, 6)
+        Dim CuFtSec = 50 / 0.0630901964 * 0.13368055556 / 60
+        Assert.Equal(Math.Sqrt(CuFtSec * 4 / (PsizVelocity * 3.14)) * 12, PsizDia, 6)
+        Units = "Imperial" : SaveConfigs() : LoadConfigs()
+        Main.ApplyTypedValue("Flow Rate", "1000")
+        Assert.Equal(1000.0, Flowrate)
+        Assert.Equal("1000 gpm", Main.Btn3.Text)
+    End Sub
+
     ' Calc_Safe_Span by hand: the shorter of the stress span and the deflection span governs.
     Private Function SafeSpan(ByVal Row As String(), ByVal InsThk As Double, ByVal Full As Boolean, ByRef By As String) As Double
         Dim OD = Val(Row(2)), ID = OD - 2 * Val(Row(3))

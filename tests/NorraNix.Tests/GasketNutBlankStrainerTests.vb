@@ -108,6 +108,15 @@ Public Class GasketNutBlankStrainerTests
     End Sub
 
     <Fact>
+    Public Sub ConeStrainerCaptionFollowsTheChosenSize()
+        Open("Srrd1")
+        For Each Item In {1, 3}
+            ItemSelected = Item : Btn1Selected()
+            Assert.Equal(ActiveDba(1, MainSize, 1) & """NPS", ActiveDba(1, MainSize, 14))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Srra2TurnsA600ClassInto300()
         Open("Srra1")
         ItemSelected = 4 : Btn2Selected()
