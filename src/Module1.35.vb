@@ -133,11 +133,11 @@ Partial Module Module1
         frmCyvibex.ToolStripButton15.Width = 40  'Get condensed buttons to restore
         SaveRevForPinging()
         ActiveTab = "Flan1" : SaveActiveTab()
-        ' TabListTab must already be dimensioned with an upper bound of at least 1. Slot 0 is not
-        ' used by the reset.
         ' SaveTablist writes all ten slots, so those that held the pages visited before the reset
         ' are emptied first.
         For Slot As Integer = 2 To 10 : TabListTab(Slot) = "" : Next
+        ' TabListTab must already be dimensioned with an upper bound of at least 1. Slot 0 is not
+        ' used by the reset.
         TabListQty = 1 : TabListTab(1) = "Flan1" : SaveTablist() : TablistIndex = 1 : SaveTabListIndex() 'Tab List
         Units = "Metric" : ListUnits = "Inches" : DegUnits = "Celsius" : Fractionize = "No" : SaveConfigs()
         frmCyvibexTop = 0 : frmCyvibexLeft = 0 : frmCyvibexWidth = 0 : frmCyvibexHeight = 0 : SaveSizeAndLocation()
