@@ -60,7 +60,7 @@ Partial Module Module1
                 ' example, 4 × 25.4 = 101.6 gives 102, and 8 × 25.4 = 203.2 gives 203.
                 Module1.InsThkForCalc(1) = 0
                 Module1.InsThkForCalc(2) = 25
-                Module1.InsThkForCalc(3) = 32
+                Module1.InsThkForCalc(3) = 38
                 Module1.InsThkForCalc(4) = 51
                 Module1.InsThkForCalc(5) = 64
                 Module1.InsThkForCalc(6) = 76
@@ -147,7 +147,7 @@ Partial Module Module1
 
                 Module1.InsThkForCalc(1) = 0
                 Module1.InsThkForCalc(2) = 25
-                Module1.InsThkForCalc(3) = 32
+                Module1.InsThkForCalc(3) = 38
                 Module1.InsThkForCalc(4) = 51
                 Module1.InsThkForCalc(5) = 64
                 Module1.InsThkForCalc(6) = 76
