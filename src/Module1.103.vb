@@ -107,6 +107,7 @@ Partial Module Module1
                 If c = 38 And Trim(Mid(frmCyvibex.Btn2_38.Text, 1, 5)) = PipeWallThk Then frmCyvibex.Btn2_38.Checked = True
                 If c = 39 And Trim(Mid(frmCyvibex.Btn2_39.Text, 1, 5)) = PipeWallThk Then frmCyvibex.Btn2_39.Checked = True
                 If c = 40 And Trim(Mid(frmCyvibex.Btn2_40.Text, 1, 5)) = PipeWallThk Then frmCyvibex.Btn2_40.Checked = True
+                If c = 41 And Trim(Mid(frmCyvibex.Btn2_41.Text, 1, 5)) = PipeWallThk Then frmCyvibex.Btn2_41.Checked = True
                 ' Kept in step with a so that the next pass addresses the next button.
                 c = c + 1
             Next
