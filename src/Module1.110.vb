@@ -248,7 +248,7 @@ Partial Module Module1
         ActiveDba(1, MainSize, 14) = Length
         ActiveDba(1, MainSize, 16) = Int(Ans1)
         ActiveDba(1, MainSize, 17) = Ans2
-        ActiveDba(1, MainSize, 15) = "Anchor"
+        ActiveDba(1, MainSize, 18) = "Anchor"
         ActiveDba(1, MainSize, 19) = "First Guide"
         ActiveDba(1, MainSize, 20) = "Dim A"
         'Sets up Label6 (Instructions at top of page )
