@@ -62,7 +62,8 @@ Partial Module Module1
 
             ' Rows 1 and 2 are never read as data. Row 3 serves only as the lower bracket, so the
             ' first interval tried is rows 3 to 4. If no row reaches the temperature,
-            ' AllowableStress keeps whatever value it held before.
+            ' AllowableStress stays empty and the calculation stops with a message.
+            AllowableStress = ""
             For I As Integer = 4 To TempPressQty
                 A = TempPress(I, 1)
                 If Val(TempPress(I, 1)) >= CalcDestemp Then
@@ -84,6 +85,11 @@ Partial Module Module1
                     Exit For
                 End If
             Next I
+            If AllowableStress = "" Then
+                Msg = "The design temperature is above the highest temperature in the material chart, please try a lower temperature or a different material"
+                MsgBox(Msg)
+                Exit Sub
+            End If
             '
             ' Calculate the Main Run Minimum Required Thickness Based on the ASME B31.3 
             ' Equation for a an ASME single line Steel pipeline. 'Results are in inches
@@ -428,8 +434,8 @@ Partial Module Module1
                 ' Example for 150#: 250 °F stops at M = 4 with A = 0.5, giving 260 − 30 × 0.5 =
                 ' 245. Above 1000 °F the last segment is extrapolated, e.g. 1050 °F gives 50 − 30
                 ' × 1.5 = 5.
-                For M = 11 To 1 Step -1
-                    If DesTemp > Ptem_Temp(M - 1) Then
+                For M = 11 To 2 Step -1
+                    If DesTemp > Ptem_Temp(M - 1) OrElse M = 2 Then
                         A = (DesTemp - Ptem_Temp(M - 1)) / (Ptem_Temp(M) - Ptem_Temp(M - 1))
                         ' The result overwrites DesignPressure. DesignPressureForCalc, set above,
                         ' plays no part in this interpolation.
@@ -441,8 +447,8 @@ Partial Module Module1
             End If
             If ASMEClass = "300#" Then
                 DesigTempPress1_300()
-                For D = 11 To 1 Step -1
-                    If DesTemp > Ptem_Temp(D - 1) Then
+                For D = 11 To 2 Step -1
+                    If DesTemp > Ptem_Temp(D - 1) OrElse D = 2 Then
                         A = (DesTemp - Ptem_Temp(D - 1)) / (Ptem_Temp(D) - Ptem_Temp(D - 1))
                         DesignPressure = (Ptem_Press(D - 1) - ((Ptem_Press(D - 1) - Ptem_Press(D)) * A))
                         Exit For
@@ -452,8 +458,8 @@ Partial Module Module1
             End If
             If ASMEClass = "600#" Then
                 DesigTempPress1_600()
-                For b = 11 To 1 Step -1
-                    If DesTemp > Ptem_Temp(b - 1) Then
+                For b = 11 To 2 Step -1
+                    If DesTemp > Ptem_Temp(b - 1) OrElse b = 2 Then
                         A = (DesTemp - Ptem_Temp(b - 1)) / (Ptem_Temp(b) - Ptem_Temp(b - 1))
                         DesignPressure = (Ptem_Press(b - 1) - ((Ptem_Press(b - 1) - Ptem_Press(b)) * A))
                         Exit For
@@ -463,8 +469,8 @@ Partial Module Module1
             End If
             If ASMEClass = "900#" Then
                 DesigTempPress1_900()
-                For f = 11 To 1 Step -1
-                    If DesTemp > Ptem_Temp(f - 1) Then
+                For f = 11 To 2 Step -1
+                    If DesTemp > Ptem_Temp(f - 1) OrElse f = 2 Then
                         A = (DesTemp - Ptem_Temp(f - 1)) / (Ptem_Temp(f) - Ptem_Temp(f - 1))
                         DesignPressure = (Ptem_Press(f - 1) - ((Ptem_Press(f - 1) - Ptem_Press(f)) * A))
                         Exit For
@@ -474,8 +480,8 @@ Partial Module Module1
             End If
             If ASMEClass = "1500#" Then
                 DesigTempPress1_1500()
-                For g = 11 To 1 Step -1
-                    If DesTemp > Ptem_Temp(g - 1) Then
+                For g = 11 To 2 Step -1
+                    If DesTemp > Ptem_Temp(g - 1) OrElse g = 2 Then
                         A = (DesTemp - Ptem_Temp(g - 1)) / (Ptem_Temp(g) - Ptem_Temp(g - 1))
                         DesignPressure = (Ptem_Press(g - 1) - ((Ptem_Press(g - 1) - Ptem_Press(g)) * A))
                         Exit For
