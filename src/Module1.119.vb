@@ -205,6 +205,7 @@ Partial Module Module1
                 ' inner Catch turns that into Found = "No", so a first run starts counting at 0.
                 regKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Belmenex\Cyvibex-Pro 14.1\Gensets\", True)
                 RegistrySetting = regKey.GetValue("Opens")
+                regKey.Close()
                 If RegistrySetting Is Nothing Then
                     Found = "No"
                 Else
@@ -240,6 +241,7 @@ Partial Module Module1
                 ' applies here.
                 regKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Belmenex\Cyvibex-Pro 14.1\Gensets\", True)
                 RegistrySetting = regKey.GetValue("TabClicks")
+                regKey.Close()
                 If RegistrySetting Is Nothing Then
                     Found = "No"
                 Else
