@@ -65,7 +65,7 @@ Partial Module Module1
                     For col = 0 To ColCount - 1
                         ' DataGetEmailAddr must already be sized for every line and for column
                         ' index 4. A line with fewer than four fields throws, and the Catch then
-                        ' leaves QtyGetEmailAddr at its old value.
+                        ' sets QtyGetEmailAddr to the lines fully read before it.
                         DataGetEmailAddr(c, col + 1) = something2(col)
                     Next col
                     c = c + 1
@@ -75,6 +75,7 @@ Partial Module Module1
             QtyGetEmailAddr = c - 1
         Catch
             A = A
+            QtyGetEmailAddr = c - 1
         End Try
     End Sub
 
@@ -108,6 +109,7 @@ Partial Module Module1
             End Using
             QtyDownloaders = c - 1
         Catch
+            QtyDownloaders = c - 1
         End Try
     End Sub
 
