@@ -139,6 +139,7 @@ Partial Module Module1
             Do While sr.Peek() > -1
                 something = sr.ReadLine()
                 something2 = something.Split(",")
+                If something2.Length < 6 Then Continue Do
                 For l = 0 To 5
                     Data(c, l + 1) = something2(l)
                     AnyInt = something2(l)
@@ -157,7 +158,7 @@ Partial Module Module1
         For i = 1 To LineQty
 
             AnyInt = Data(i, 5)
-            If Not Data(i, 5) = 1 & Data(i, 5) = 6 & Data(i, 5) = 9 & Data(i, 5) = 7 Then SvgLine(i) = "<line x1=" & Inchsign & Data(i, 1) & Inchsign & " y1=" & Inchsign & Data(i, 2) & Inchsign & " x2=" & Inchsign & Data(i, 3) & Inchsign & " y2=" & Inchsign & Data(i, 4) & Inchsign & " style= " & Inchsign & " stroke: rgb(0, 0,0 );stroke-width: .9;" & Inchsign & "></line>"
+            If Not (Data(i, 5) = 1 Or Data(i, 5) = 6 Or Data(i, 5) = 9 Or Data(i, 5) = 7) Then SvgLine(i) = "<line x1=" & Inchsign & Data(i, 1) & Inchsign & " y1=" & Inchsign & Data(i, 2) & Inchsign & " x2=" & Inchsign & Data(i, 3) & Inchsign & " y2=" & Inchsign & Data(i, 4) & Inchsign & " style= " & Inchsign & " stroke: rgb(0, 0,0 );stroke-width: .9;" & Inchsign & "></line>"
             If Data(i, 5) = 9 Then SvgLine(i) = "<line x1=" & Inchsign & Data(i, 1) & Inchsign & " y1=" & Inchsign & Data(i, 2) & Inchsign & " x2=" & Inchsign & Data(i, 3) & Inchsign & " y2=" & Inchsign & Data(i, 4) & Inchsign & " style= " & Inchsign & " stroke: rgb(0, 0,0 );stroke-width: 2.5;" & Inchsign & "></line>"
             If Data(i, 5) = 7 Then SvgLine(i) = "<line x1=" & Inchsign & Data(i, 1) & Inchsign & " y1=" & Inchsign & Data(i, 2) & Inchsign & " x2=" & Inchsign & Data(i, 3) & Inchsign & " y2=" & Inchsign & Data(i, 4) & Inchsign & " style= " & Inchsign & " stroke: rgb(0, 0,0 );stroke-width: .5;" & Inchsign & "></line>"
 
@@ -165,27 +166,27 @@ Partial Module Module1
 
                 If Config = 1 Or Config = 2 Then
                     AnyString = Trim(Str(Val(Data(i, 3)) - Val(Data(i, 1))))
-                    SvgLine(i) = "<text x=" & Inchsign & Data(i, 1) & Inchsign & " y=" & Inchsign & Data(i, 2) & Inchsign & " alignment-baseline=" & Inchsign & "middle" & Inchsign & "text-anchor=" & Inchsign & "middle" & Inchsign & " tspan font-weight=" & Inchsign & " bold" & Inchsign & "fill=" & Inchsign & "rgb(0,0,0)" & Inchsign & " Class= " & Inchsign & "heavy" & Inchsign & "> [[" & AnyString & "]]</tspan></text>"
+                    SvgLine(i) = "<text x=" & Inchsign & Data(i, 1) & Inchsign & " y=" & Inchsign & Data(i, 2) & Inchsign & " alignment-baseline=" & Inchsign & "middle" & Inchsign & " text-anchor=" & Inchsign & "middle" & Inchsign & "><tspan font-weight=" & Inchsign & "bold" & Inchsign & " fill=" & Inchsign & "rgb(0,0,0)" & Inchsign & " Class= " & Inchsign & "heavy" & Inchsign & "> [[" & AnyString & "]]</tspan></text>"
                 End If
                 If Config = 3 Or Config = 4 Then
                     AnyString = Trim(Str(Val(Data(i, 3)) - Val(Data(i, 1))))
-                    SvgLine(i) = "<text x=" & Inchsign & Data(i, 1) & Inchsign & " y=" & Inchsign & Data(i, 2) & Inchsign & " alignment-baseline=" & Inchsign & "middle" & Inchsign & "text-anchor=" & Inchsign & "middle" & Inchsign & " tspan font-weight=" & Inchsign & " bold" & Inchsign & "fill=" & Inchsign & "rgb(0,0,0)" & Inchsign & " Class= " & Inchsign & "heavy" & Inchsign & "> [[" & AnyString & "]]&#34;</tspan></text>"
+                    SvgLine(i) = "<text x=" & Inchsign & Data(i, 1) & Inchsign & " y=" & Inchsign & Data(i, 2) & Inchsign & " alignment-baseline=" & Inchsign & "middle" & Inchsign & " text-anchor=" & Inchsign & "middle" & Inchsign & "><tspan font-weight=" & Inchsign & "bold" & Inchsign & " fill=" & Inchsign & "rgb(0,0,0)" & Inchsign & " Class= " & Inchsign & "heavy" & Inchsign & "> [[" & AnyString & "]]&#34;</tspan></text>"
                 End If
             End If
 
             If Data(i, 5) = 6 Then
                 AnyString = Trim(Str(Val(Data(i, 3)) - Val(Data(i, 1))))
                 If DataFolder1 = "Flan" Then
-                    SvgLine(i) = "<text x=" & Inchsign & Data(i, 1) & Inchsign & " y=" & Inchsign & Data(i, 2) & Inchsign & " alignment-baseline=" & Inchsign & "middle" & Inchsign & "text-anchor=" & Inchsign & "left" & Inchsign & " tspan font-weight=" & Inchsign & " bold" & Inchsign & "fill=" & Inchsign & "rgb(0,0,0)" & Inchsign & " Class= " & Inchsign & "heavy" & Inchsign & "> [[" & AnyString & "]]</tspan></text>"
+                    SvgLine(i) = "<text x=" & Inchsign & Data(i, 1) & Inchsign & " y=" & Inchsign & Data(i, 2) & Inchsign & " alignment-baseline=" & Inchsign & "middle" & Inchsign & " text-anchor=" & Inchsign & "start" & Inchsign & "><tspan font-weight=" & Inchsign & "bold" & Inchsign & " fill=" & Inchsign & "rgb(0,0,0)" & Inchsign & " Class= " & Inchsign & "heavy" & Inchsign & "> [[" & AnyString & "]]</tspan></text>"
                 Else
-                    SvgLine(i) = "<text x=" & Inchsign & Data(i, 1) & Inchsign & " y=" & Inchsign & Data(i, 2) & Inchsign & " alignment-baseline=" & Inchsign & "middle" & Inchsign & "text-anchor=" & Inchsign & "middle" & Inchsign & " tspan font-weight=" & Inchsign & " bold" & Inchsign & "fill=" & Inchsign & "rgb(0,0,0)" & Inchsign & " Class= " & Inchsign & "heavy" & Inchsign & "> [[" & AnyString & "]]</tspan></text>"
+                    SvgLine(i) = "<text x=" & Inchsign & Data(i, 1) & Inchsign & " y=" & Inchsign & Data(i, 2) & Inchsign & " alignment-baseline=" & Inchsign & "middle" & Inchsign & " text-anchor=" & Inchsign & "middle" & Inchsign & "><tspan font-weight=" & Inchsign & "bold" & Inchsign & " fill=" & Inchsign & "rgb(0,0,0)" & Inchsign & " Class= " & Inchsign & "heavy" & Inchsign & "> [[" & AnyString & "]]</tspan></text>"
                 End If
             End If
 
             If Data(i, 5) = 99 Then
                 AnyString = Trim(Str(Val(Data(i, 3)) - Val(Data(i, 1))))
 
-                SvgLine(i) = "<text x=" & Inchsign & Data(i, 1) & Inchsign & " y=" & Inchsign & Data(i, 2) & Inchsign & " alignment-baseline=" & Inchsign & "middle" & Inchsign & "text-anchor=" & Inchsign & "middle" & Inchsign & " tspan font-weight=" & Inchsign & " bold" & Inchsign & "fill=" & Inchsign & "rgb(0,0,0)" & Inchsign & " Class= " & Inchsign & "heavy" & Inchsign & "> [[DB2_" & AnyString & "]]</tspan></text>"
+                SvgLine(i) = "<text x=" & Inchsign & Data(i, 1) & Inchsign & " y=" & Inchsign & Data(i, 2) & Inchsign & " alignment-baseline=" & Inchsign & "middle" & Inchsign & " text-anchor=" & Inchsign & "middle" & Inchsign & "><tspan font-weight=" & Inchsign & "bold" & Inchsign & " fill=" & Inchsign & "rgb(0,0,0)" & Inchsign & " Class= " & Inchsign & "heavy" & Inchsign & "> [[DB2_" & AnyString & "]]</tspan></text>"
             End If
 
         Next i
