@@ -106,6 +106,7 @@ Partial Module Module1
             frmCyvibex.ToolStripButton3.Visible = True
             frmCyvibex.ToolStripButton4.Visible = True
             frmCyvibex.Combo1.Visible = True
+            frmCyvibex.StatusStrip_Tab_Label.Visible = True
 
         Catch
             ActiveSub = ActiveTab
