@@ -31,9 +31,9 @@ Partial Module Module1
                 DataBaseName2 = "Pipe" & Sch
             End If
             DataFolder1 = "Flan"
-            ' The column depends on the face type. For example, FaceIndex 2 reads column 14. The
-            ' routines below use an offset of 11 instead of 12.
-            Sensor1 = 12 + FaceIndex
+            ' The column depends on the face type. For example, FaceIndex 2 reads column 13. The
+            ' routines below use the same offset of 11.
+            Sensor1 = 11 + FaceIndex
             LoadDataBase1()
             DataFolder2 = "Pipe"
             Sensor2 = 4
@@ -517,14 +517,20 @@ Partial Module Module1
             frmCyvibex.Btn1.ToolTipText = "Size"
             frmCyvibex.Btn2.ToolTipText = "ASME Class"
             DesigBtns()
-            ' Only the buttons are disabled here. ASMEClassEnabled and ChkType keep whatever
-            ' values an earlier routine left.
+            ChkType = "U_C_Z"
+            ' Each closed class is flagged in ASMEClassEnabled as well as on its button.
             frmCyvibex.Btn2_1.Enabled = False
+            ASMEClassEnabled(1) = "False"
             frmCyvibex.Btn2_3.Enabled = False
+            ASMEClassEnabled(3) = "False"
             frmCyvibex.Btn2_4.Enabled = False
+            ASMEClassEnabled(4) = "False"
             frmCyvibex.Btn2_5.Enabled = False
+            ASMEClassEnabled(5) = "False"
             frmCyvibex.Btn2_6.Enabled = False
+            ASMEClassEnabled(6) = "False"
             frmCyvibex.Btn2_7.Enabled = False
+            ASMEClassEnabled(7) = "False"
 
             If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then
                 ErrorMessageSizeClass()
