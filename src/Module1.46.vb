@@ -191,7 +191,7 @@ Partial Module Module1
             AnyString = ActiveDba(1, MainSize, 27)
             AnyString2 = WeightFactor
 
-            TempString = CStr(Math.Round((ActiveDba(1, MainSize, 27) * WeightFactor) / 5) * 5)
+            TempString = CStr(Math.Round((Val(ActiveDba(1, MainSize, 27)) * WeightFactor) / 5) * 5)
             FormatDim()
             frmCyvibex.Label2.Text = "Flange Wt = " + TempString + " " + WeightSign
             TempString = CStr(Math.Round((Val(ActiveDba(1, MainSize, 39 + FaceIndex)) * WeightFactor) / 5) * 5)
