@@ -125,7 +125,7 @@ Partial Module Module1
     ''' </summary>
     Public Sub Ftbw9()
         Try
-            SubTab = "Ftbw7a"
+            SubTab = "Ftbw9a"
             TabbCount = 9
             TabbQty = 11
             MinMainSize = 6
