@@ -166,14 +166,13 @@ Partial Module Module1
                 SaveSizeAndLocation()
             End If
 
-            ' A value below these limits makes all four zero and saves them. The next load then
-            ' reads Top as 0 and falls back to the defaults. 120 and 84 are one tenth of the
-            ' default width and height.
+            ' A value below these limits puts all four back to the defaults and saves them. 120
+            ' and 84 are one tenth of the default width and height.
             If frmCyvibexTop < 10 Or frmCyvibexLeft < 10 Or frmCyvibexWidth < 120 Or frmCyvibexHeight < 84 Then
-                frmCyvibexTop = 0
-                frmCyvibexLeft = 0
-                frmCyvibexWidth = 0
-                frmCyvibexHeight = 0
+                frmCyvibexTop = 180
+                frmCyvibexLeft = 400
+                frmCyvibexWidth = 1120
+                frmCyvibexHeight = 840
                 SaveSizeAndLocation()
             End If
 

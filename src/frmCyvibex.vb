@@ -31,7 +31,8 @@ Public Class frmCyvibex
         DesigCombos()
         LoadConfigs()
         LoadSizeAndLocation()
-        ' LoadSizeAndLocation zeroes values it finds unusable; this run then keeps the defaults.
+        ' LoadSizeAndLocation puts back the defaults for values it finds unusable; a Top of 0 is
+        ' left only when reading fails, and this run then keeps the defaults.
         If frmCyvibexTop <> 0 Then
             Top = frmCyvibexTop
             Left = frmCyvibexLeft
