@@ -155,7 +155,7 @@ Partial Module Module1
     Sub Vlfl1Headers()
         Try
             frmCyvibex.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face
-            TempString = Math.Round(ActiveDba(1, MainSize, 11) * WeightFactor, 2)
+            TempString = Math.Round(Val(ActiveDba(1, MainSize, 11)) * WeightFactor, 2)
             frmCyvibex.Label2.Text = "Valve Weight = " & TempString & WeightSign
             frmCyvibex.Label3.Text = ""
             frmCyvibex.Label4.Text = ""
