@@ -173,7 +173,9 @@ Partial Module Module1
             Dim MyGraphics As Graphics = frmCyvibex.CreateGraphics()
             ' The bitmap is the full form size, so drawing it at 0,0 covers the whole form. It
             ' stays in b1 after this routine ends.
-            b1 = New Bitmap(frmCyvibex.Width, frmCyvibex.Height, frmCyvibex.CreateGraphics())
+            If b1 IsNot Nothing Then b1.Dispose()
+            b1 = New Bitmap(frmCyvibex.Width, frmCyvibex.Height, MyGraphics)
+            MyGraphics.Dispose()
             MyGraphics = Graphics.FromImage(b1)
             Dim MyFont1 As New Font("Verdana", 16, FontStyle.Bold)
             Dim MyFont2 As New Font("Verdana", 28, FontStyle.Bold)
@@ -221,9 +223,17 @@ Partial Module Module1
 
             MypenRed.Dispose()
             MyGraphics.Dispose()
+            MyFont1.Dispose()
+            MyFont2.Dispose()
+            MyNavy.Dispose()
+            MySFC.Dispose()
+            MySFR.Dispose()
+            MyWhitebrush.Dispose()
             ' Anything drawn through CreateGraphics is not kept by the form, so the next repaint
             ' of that area erases it.
-            frmCyvibex.CreateGraphics.DrawImage(b1, 0, 0)
+            Using FormGraphics As Graphics = frmCyvibex.CreateGraphics()
+                FormGraphics.DrawImage(b1, 0, 0)
+            End Using
         Catch
             ActiveSub = ActiveTab
             ErrorCatch()
