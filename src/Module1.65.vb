@@ -130,8 +130,7 @@ Partial Module Module1
       If frmCyvibex.Btn3.ToolTipText = "Pipe 2 Size" Then
         ' SmallSize - LowerLimit + 1 turns the size into a 1-based item position. For example, a
         ' SmallSize of 5 with a LowerLimit of 3 gives 3, which ticks Btn3_3. Only positions 1 to
-        ' 40 are matched, so a position of 0 or less, or one above 40, ticks nothing even though
-        ' items up to Btn3_44 can be shown.
+        ' 44 are matched, so a position of 0 or less, or one above 44, ticks nothing.
         If SmallSize - LowerLimit + 1 = 1 Then frmCyvibex.Btn3_1.Checked = True
         If SmallSize - LowerLimit + 1 = 2 Then frmCyvibex.Btn3_2.Checked = True
         If SmallSize - LowerLimit + 1 = 3 Then frmCyvibex.Btn3_3.Checked = True
@@ -172,6 +171,10 @@ Partial Module Module1
         If SmallSize - LowerLimit + 1 = 38 Then frmCyvibex.Btn3_38.Checked = True
         If SmallSize - LowerLimit + 1 = 39 Then frmCyvibex.Btn3_39.Checked = True
         If SmallSize - LowerLimit + 1 = 40 Then frmCyvibex.Btn3_40.Checked = True
+        If SmallSize - LowerLimit + 1 = 41 Then frmCyvibex.Btn3_41.Checked = True
+        If SmallSize - LowerLimit + 1 = 42 Then frmCyvibex.Btn3_42.Checked = True
+        If SmallSize - LowerLimit + 1 = 43 Then frmCyvibex.Btn3_43.Checked = True
+        If SmallSize - LowerLimit + 1 = 44 Then frmCyvibex.Btn3_44.Checked = True
       End If
     Catch
       ' Any exception skips every step after the line that failed. Labels and items already
