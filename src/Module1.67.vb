@@ -42,11 +42,9 @@ Partial Module Module1
                 If ASMEClass2 = "900#" Then frmCyvibex.Btn5_5.Checked = True
                 If ASMEClass2 = "1500#" Then frmCyvibex.Btn5_6.Checked = True
                 If ASMEClass2 = "2500#" Then frmCyvibex.Btn5_7.Checked = True
-                ' Items 8 and 9 are ticked from the MainSize - MinMainSize + 1 position, not from
-                ' ASMEClass2. For example, MainSize 12 with MinMainSize 5 gives 8 and ticks
-                ' Btn5_8.
-                If MainSize - MinMainSize + 1 = 8 Then frmCyvibex.Btn5_8.Checked = True
-                If MainSize - MinMainSize + 1 = 9 Then frmCyvibex.Btn5_9.Checked = True
+                ' Items 8 and 9 are ticked when ASMEClass2 matches their item text.
+                If Not ASMEClass2 = "" AndAlso ASMEClass2 = frmCyvibex.Btn5_8.Text Then frmCyvibex.Btn5_8.Checked = True
+                If Not ASMEClass2 = "" AndAlso ASMEClass2 = frmCyvibex.Btn5_9.Text Then frmCyvibex.Btn5_9.Checked = True
             End If
         Catch
             ' Any failure goes to ErrorCatch, with ActiveSub set to the current tab name first.
