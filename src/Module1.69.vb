@@ -257,6 +257,7 @@ Partial Module Module1
                 ' exactly as the database cell does. For example, "50" matches but "50.0" does
                 ' not. This block must stay after the text blocks. Checked is only ever set to
                 ' True here, so a button checked earlier is not cleared by this routine.
+                If ActiveDba(1, i, ListCol) <> ActiveDba(1, i + 1, ListCol) Then
                 If iii = 1 And frmCyvibex.Btn1_1.Text = PipeNominalBore & ListUnitsSign Then
                     frmCyvibex.Btn1_1.Checked = True
                 End If
@@ -441,6 +442,7 @@ Partial Module Module1
 
                 If iii = 44 And frmCyvibex.Btn1_44.Text = PipeNominalBore & ListUnitsSign Then
                     frmCyvibex.Btn1_44.Checked = True
+                End If
                 End If
 
                 ' The counter moves to the next button only after the text and check blocks above
