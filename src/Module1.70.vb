@@ -157,9 +157,9 @@ Partial Module Module1
                     frmCyvibex.Btn1_44.Text = ActiveDba(1, i, ListCol) & ListUnitsSign
                 End If
 
-                ' This check runs on every row with the current k, so it reads whatever text
-                ' button k holds at that moment. On the last row of a run, that is the label just
-                ' written above.
+                ' This check runs only on the last row of a run, so button k then holds the label
+                ' just written above.
+                If ActiveDba(1, i, ListCol) <> ActiveDba(1, i + 1, ListCol) Then
                 If k = 1 And frmCyvibex.Btn1_1.Text = PipeNominalBore2 & ListUnitsSign Then
                     frmCyvibex.Btn1_1.Checked = True
                 End If
@@ -291,6 +291,7 @@ Partial Module Module1
                 End If
                 If k = 44 And frmCyvibex.Btn1_44.Text = PipeNominalBore2 & ListUnitsSign Then
                     frmCyvibex.Btn1_44.Checked = True
+                End If
                 End If
 
                 ' k moves to the next button only at a change of size, so after the loop it equals
