@@ -190,13 +190,13 @@ Partial Module Module1
                 frmCyvibex.Btn3.Text = ActiveDba(1, SmallSize, ListCol) & ListUnitsSign
             End If
             ' This restore runs only after both Btn3 assignments, so Btn3 also gets the blanked
-            ' sign. The Catch path leaves this line out, so ListUnitsSign stays as set above if
-            ' anything in the Try fails.
+            ' sign. The Catch path restores ListUnitsSign as well if anything in the Try fails.
             ListUnitsSign = TempListUnitsSign
 
         Catch ex As Exception
             ' ErrorCatch is called with ActiveSub holding the tab name, not the name of this sub.
             ActiveSub = ActiveTab
+            ListUnitsSign = TempListUnitsSign
             ErrorCatch()
             Exit Sub
         End Try
