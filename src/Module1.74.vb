@@ -85,10 +85,11 @@ Partial Module Module1
                 frmCyvibex.Btn4.Text = ActiveDba(1, SmallSize, ListCol) & ListUnitsSign
             End If
 
-            ' This restore sits inside Try, so it is skipped when an error jumps to Catch.
+            ' The Catch path restores the sign as well, before ErrorCatch redraws the page.
             ListUnitsSign = TempListUnitsSign  ' Rev 13.10.5
         Catch
             ActiveSub = ActiveTab
+            ListUnitsSign = TempListUnitsSign
             ErrorCatch()
         End Try
     End Sub
