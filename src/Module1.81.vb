@@ -148,8 +148,10 @@ Partial Module Module1
 
             frmCyvibex.Label6.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label6.Height - 8
             frmCyvibex.Label6.Text = "StudBolt Size : " & ActiveDba(1, MainSize, 21) & Chr(34) & " UNC  (or M" & ActiveDba(1, MainSize, 26) & ")  x " & ActiveDba(1, MainSize, 22 + FaceIndex) & Inchsign & " Long"
+            If Face <> "RTJ" Then frmCyvibex.Label5.Text = ""
             frmCyvibex.Label5.Top = frmCyvibex.Label6.Top - frmCyvibex.Label5.Height - 8
             If Face = "RTJ" Then frmCyvibex.Label5.Text = "RTJ Distance Between Flgs : " & ActiveDba(1, MainSize, 16) & Inchsign
+            If Face <> "RTJ" Then frmCyvibex.Label4.Text = ""
             frmCyvibex.Label4.Top = frmCyvibex.Label5.Top - frmCyvibex.Label4.Height - 8
             If Face = "RTJ" Then frmCyvibex.Label4.Text = "RTJ Ring No : " & ActiveDba(1, MainSize, 15)
 
@@ -262,6 +264,7 @@ Partial Module Module1
             If ActiveTab <> CurrentDxf Then Call WhiteBlock()
             CurrentDxf = ActiveTab                              'Tracks which DXF file is being used
             xx = 1
+            c = 0
 
             sc = 1
             ' This needs lineVar2 dimensioned to at least 20000. Slots left over from a longer

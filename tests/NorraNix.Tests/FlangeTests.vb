@@ -52,7 +52,7 @@ Public Class FlangeTests
     <Fact>
     Public Sub RtjSwitchesTheDrawing()
         StartMainWindow()
-        For Each Page In {"Flan3", "Flaa2", "Orif1"}
+        For Each Page In {"Flan3", "Flaa2", "Orif1", "Flan7"}
             Open(Page)
             If Page = "Orif1" Then ItemSelected = 4 : Btn2Selected()      ' 600#: Orif1 keeps one drawing at 300#
             ItemSelected = 1 : Btn3Selected()
@@ -61,6 +61,10 @@ Public Class FlangeTests
             Assert.Equal(Page & "a", CurrentDxf)
             Assert.Equal(Page, ActiveTab)
             Assert.StartsWith("RTJ Ring No : R-", Forms.frmCyvibex.Label4.Text)
+            ' Back on RF, the ring number and the RTJ distance are gone.
+            ItemSelected = 1 : Btn3Selected()
+            Assert.Equal("", Forms.frmCyvibex.Label4.Text)
+            Assert.Equal("", Forms.frmCyvibex.Label5.Text)
         Next
     End Sub
 
