@@ -231,10 +231,11 @@ Partial Module Module1
         Try
             Dim TextLine As String = ""
             If System.IO.File.Exists(TextFilePath) = True Then
-                Dim objReader As New System.IO.StreamReader(TextFilePath)
-                Do While objReader.Peek() <> -1
-                    TextLine = TextLine & objReader.ReadLine() & vbNewLine
-                Loop
+                Using objReader As New System.IO.StreamReader(TextFilePath)
+                    Do While objReader.Peek() <> -1
+                        TextLine = TextLine & objReader.ReadLine() & vbNewLine
+                    Loop
+                End Using
 
                 frmAbout.TextBox5.Text = TextLine
                 ' Trim removes only spaces, so the text still ends with the vbNewLine added in the
@@ -324,7 +325,7 @@ Partial Module Module1
                         End If
                         If Trim(lineVar2(c + 6)) = "7" Then colr = 9
 
-                        lineMem(lc, 1) = lineVar2(linetype(1))
+                        lineMem(lc, 1) = CStr(linetype(1))
                         ' Rounds to three decimals, so 12.34567 becomes 12.346. Math.Round rounds
                         ' exact halves to the even digit.
                         lineMem(lc, 2) = CStr(Math.Round(Val(lineVar2(c + 10)) * 1000) / 1000)
