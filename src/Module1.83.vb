@@ -12,23 +12,25 @@ Partial Module Module1
         Dim Pn As New Pen(Color.White)
         'Startup Graphics and Variables
         Dim gr As Graphics
+        Dim f1 As New Font("Verdana", 16, FontStyle.Bold)
+        Dim f2 As New Font("Verdana", 28, FontStyle.Bold)
+        Dim bb2 As New SolidBrush(Color.FromArgb(6, 33, 52))
+        Dim g1 As New StringFormat(StringFormatFlags.NoClip)
+        Dim g2 As New StringFormat(StringFormatFlags.NoClip)
+        Dim g3 As New StringFormat(StringFormatFlags.NoClip)
+        Dim bb1 As New SolidBrush(Color.White)
+        Dim p1 As New Pen(Color.FromArgb(255, 255, 0, 0), 0)
 
         Try
 
             'Creates object of graphic object 
             gr = frmCyvibex.CreateGraphics()
             'Create the bitmap of the same height and width as the form
-            b1 = New Bitmap(frmCyvibex.Width, frmCyvibex.Height, frmCyvibex.CreateGraphics())
+            If b1 IsNot Nothing Then b1.Dispose()
+            b1 = New Bitmap(frmCyvibex.Width, frmCyvibex.Height, gr)
+            gr.Dispose()
             'This converts Gr into a graphics object for drawing methods.
             gr = Graphics.FromImage(b1)
-            Dim f1 As New Font("Verdana", 16, FontStyle.Bold)
-            Dim f2 As New Font("Verdana", 28, FontStyle.Bold)
-            Dim bb2 As New SolidBrush(Color.FromArgb(6, 33, 52))
-            Dim g1 As New StringFormat(StringFormatFlags.NoClip)
-            Dim g2 As New StringFormat(StringFormatFlags.NoClip)
-            Dim g3 As New StringFormat(StringFormatFlags.NoClip)
-            Dim bb1 As New SolidBrush(Color.White)
-            Dim p1 As New Pen(Color.FromArgb(255, 255, 0, 0), 0)
 
             GoldenRatio = 0.6466
             gr.RotateTransform(0)
@@ -108,7 +110,7 @@ Partial Module Module1
 
                         ' Not made absolute here, so X22 must be at least X11 for a valid index.
                         xxp = X22 - X11
-                        TempString = ActiveDba(2, MainSize, xxp) & Inchsign 'Flange Thickness as main caption
+                        TempString = ActiveDba(2, MainSize, xxp) 'Flange Thickness as main caption
                         FormatDim()
                         FractionizeIfNeccessary()
 
@@ -242,12 +244,23 @@ Partial Module Module1
             Pn.Dispose()
             gr.Dispose()
             ' Everything is drawn to b1 first and copied to the form in a single call.
-            frmCyvibex.CreateGraphics().DrawImage(b1, 0, 0)
+            Using fg As Graphics = frmCyvibex.CreateGraphics()
+                fg.DrawImage(b1, 0, 0)
+            End Using
 
         Catch
             ActiveSub = ActiveTab
             ErrorCatch()
 
+        Finally
+            f1.Dispose()
+            f2.Dispose()
+            bb2.Dispose()
+            g1.Dispose()
+            g2.Dispose()
+            g3.Dispose()
+            bb1.Dispose()
+            p1.Dispose()
         End Try
 
     End Sub
