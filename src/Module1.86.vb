@@ -11,8 +11,8 @@ Partial Module Module1
         For i As Integer = 1 To SectorQty
             ' Only entries exactly four characters long are used as folder names under the
             ' relative Database path.
-            If Len(Sector(i)) = 4 Then
-                A = Sector(i)
+            If Len(Sector(2 * i - 1)) = 4 Then
+                A = Sector(2 * i - 1)
                 Kill("Database/" & A & "/*.bak")
             End If
         Next

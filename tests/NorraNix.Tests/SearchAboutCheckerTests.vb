@@ -54,14 +54,15 @@ Public Class SearchAboutCheckerTests
     Public Sub ResetForDistributionReadsTheSectorsAndClearsTheirBackups()
         StartMainWindow()
         Assert.True(IO.File.Exists("Database/Gensets/Sectors.set"))
-        Dim Bak = "Database/Blnu/Test.bak"
-        IO.File.WriteAllText(Bak, "")
+        ' The first and the last sector listed: every sector's backups go.
+        Dim Baks = {"Database/Blnu/Test.bak", "Database/Wbpi/Test.bak"}
+        For Each Bak In Baks : IO.File.WriteAllText(Bak, "") : Next
         Try
             KillBaks()
-            Assert.False(IO.File.Exists(Bak))
+            For Each Bak In Baks : Assert.False(IO.File.Exists(Bak), Bak) : Next
             Assert.Equal(IO.Directory.GetDirectories("DataBase").Length - 1, SectorQty)
         Finally
-            IO.File.Delete(Bak)
+            For Each Bak In Baks : IO.File.Delete(Bak) : Next
         End Try
     End Sub
 
