@@ -633,7 +633,7 @@ Partial Module Module1
 
             MinMainSize = 5
             LowerLimit = 5
-            HigherLimit = MainSize = 1
+            HigherLimit = MainSize
 
             If Units = "Imperial" Then
                 Inchsign = Chr(34)
