@@ -168,7 +168,7 @@ Partial Module Module1
             RatingEnabled(4) = False
 
             If ActiveDba(1, MainSize, Sensor1) = "" Or ActiveDba(1, MainSize, Sensor1) = "N/A" Then
-                ErrorMessageSizeClass()
+                ErrorMessageSizeRating()
             Else
                 Wbpi9_Headers()
                 GotoForm()
