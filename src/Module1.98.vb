@@ -60,8 +60,8 @@ Partial Module Module1
     Public Sub Srra4_Headers()
         Try
 
-            ' The size here is always read from column 1, whatever ListCol holds.
-            frmCyvibex.Label1.Text = (DN & ActiveDba(1, MainSize, 1) & ListUnitsSign & NPS & " " & Title)
+            ' The size here is read from column ListCol.
+            frmCyvibex.Label1.Text = (DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " " & Title)
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 8)) * WeightFactor, 2)
             frmCyvibex.Label2.Text = ("Weight = " & TempString & WeightSign)
             frmCyvibex.Label3.Text = ""
