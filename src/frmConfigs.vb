@@ -487,15 +487,19 @@ Public Class frmConfigs
             ' system: 2 and 1 for NPS, 50 and 25 for DN. The current tab is restored and saved
             ' afterwards.
             TempTab = ActiveTab
+            SaveSettings()
             ActiveTab = "Fswa1"
+            LoadSettings()
             PipeNominalBore2 = 2
             PipeReducedSize = 1
             SaveSettings()
             ActiveTab = "Fswa2"
+            LoadSettings()
             PipeNominalBore2 = 2
             PipeReducedSize = 1
             SaveSettings()
             ActiveTab = TempTab
+            LoadSettings()
             SaveSettings()
 
         Else
@@ -510,15 +514,19 @@ Public Class frmConfigs
             DN = "DN"
 
             TempTab = ActiveTab
+            SaveSettings()
             ActiveTab = "Fswa1"
+            LoadSettings()
             PipeNominalBore2 = 50
             PipeReducedSize = 25
             SaveSettings()
             ActiveTab = "Fswa2"
+            LoadSettings()
             PipeNominalBore2 = 50
             PipeReducedSize = 25
             SaveSettings()
             ActiveTab = TempTab
+            LoadSettings()
             SaveSettings()
 
         End If

@@ -97,6 +97,11 @@ Public Class NavigationTests
     <Fact>
     Public Sub SettingsAppliesUsCustomaryUnitsToThePage()
         Dim Main = StartMainWindow()
+        ActiveTab = "Fswa1" : Clicker()
+        Dim SwageSize = MainSize
+        ActiveTab = "Flan1" : Clicker()
+        ItemSelected = 1 : Btn1Selected()
+        Assert.NotEqual(SwageSize, MainSize)
         Main.ToolStripButton9.PerformClick()
         Assert.True(SettingsFormOpen)
         Forms.frmConfigs.RadioButton2.Checked = True
@@ -104,5 +109,8 @@ Public Class NavigationTests
         Assert.Equal("Imperial", Units)
         Assert.False(SettingsFormOpen)
         Assert.EndsWith(" lb", Main.Label2.Text)
+        ' Apply resets the swage pages' reducer sizes, and nothing else of theirs.
+        ActiveTab = "Fswa1" : Clicker()
+        Assert.Equal(SwageSize, MainSize)
     End Sub
 End Class
