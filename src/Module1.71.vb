@@ -95,6 +95,7 @@ Partial Module Module1
         Catch ex As Exception
             ' ActiveSub gets the table name, not the routine name.
             ActiveSub = ActiveTab
+            ListUnitsSign = TempListUnitsSign
             ErrorCatch()
         End Try
     End Sub
