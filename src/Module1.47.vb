@@ -9,7 +9,7 @@ Partial Module Module1
             ' The weight is converted, then rounded to the nearest 5. For example, 123 kg x
             ' 2.20462 = 271.17, /5 = 54.23, which rounds to 54, and x5 gives 270 lb. Math.Round
             ' sends halves to even, so 312.5 / 5 = 62.5 becomes 62 and shows 310, not 315.
-            TempString = Math.Round(ActiveDba(1, MainSize, 29) * WeightFactor / 5) * 5
+            TempString = Math.Round(Val(ActiveDba(1, MainSize, 29)) * WeightFactor / 5) * 5
             ' FormatDim runs between setting TempString and reading it, so whatever it does to
             ' TempString shows in the label.
             FormatDim()
@@ -55,7 +55,7 @@ Partial Module Module1
     Public Sub Flap1_Headers()
         Try
             frmCyvibex.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face 'we can update the form Controls here
-            TempString = Math.Round(ActiveDba(1, MainSize, 16) * WeightFactor / 5) * 5
+            TempString = Math.Round(Val(ActiveDba(1, MainSize, 16)) * WeightFactor / 5) * 5
             FormatDim()
             frmCyvibex.Label2.Text = "Flange Wt = " & TempString & " " & WeightSign
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 21)) * WeightFactor / 5) * 5
@@ -83,7 +83,7 @@ Partial Module Module1
     Public Sub Flap2_Headers()
         Try
             frmCyvibex.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " " & Title & " " & ASMEClass & " " & Face 'we can update the form Controls here
-            TempString = Math.Round(ActiveDba(1, MainSize, 17) * WeightFactor / 5) * 5
+            TempString = Math.Round(Val(ActiveDba(1, MainSize, 17)) * WeightFactor / 5) * 5
             FormatDim()
             frmCyvibex.Label2.Text = "Flange Wt = " & TempString & " " & WeightSign
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 21)) * WeightFactor / 5) * 5
