@@ -62,7 +62,6 @@ Partial Module Module1
                 InsDat3 = InsDat1
             End If
         Catch
-            A = A
         End Try
     End Sub
     Public Sub LoadInsDat2()

@@ -95,7 +95,6 @@ Partial Module Module1
                 If ItemSelected = 6 Then ASMEClass = "1500#"
                 If ItemSelected = 7 Then ASMEClass = "2500#"
             End If
-            PipeNominalBore = PipeNominalBore
             ' Saving comes before Clicker, so the refreshed display follows the stored settings.
             SaveSettings()
             Clicker()

@@ -13,7 +13,6 @@ Partial Module Module1
     ''' </summary>
     Public Sub Clicker()
         Try
-            PipeNominalBore = PipeNominalBore
             ' Reloads the history from storage so the check below sees the saved list rather than
             ' a copy held in memory.
             LoadTabList()
@@ -36,7 +35,6 @@ Partial Module Module1
                 SaveTablist()
                 SaveTabListIndex()
             End If
-            PipeNominalBore = PipeNominalBore
             ' Both items are enabled first and then disabled at the ends. With a single entry,
             ' index 1 is also the last, so both end up disabled.
             frmCyvibex.ToolStripMenuItem1.Enabled = True
@@ -47,18 +45,15 @@ Partial Module Module1
             ' At the first entry there is nothing earlier, so ToolStripMenuItem2 is turned off.
             If TablistIndex = 1 Then frmCyvibex.ToolStripMenuItem2.Enabled = False
             frmCyvibex.LinkLabel1.Visible = False
-            PipeNominalBore = PipeNominalBore
             ' Settings, title and selection state are prepared before the page routine runs, so
             ' that routine works from current values.
             LoadSettings()
-            PipeNominalBore = PipeNominalBore
             GetTitle()
             AddChecks()
             DesigClassFaceSchRatingEtc()
             ' Shows the current position in the history. For example, 2 means the second of
             ' TabListQty entries.
             frmCyvibex.ToolStripTextBox3.Text = TablistIndex
-            PipeNominalBore = PipeNominalBore
 
 
             ' Each tab name calls at most one routine, because the names are distinct. The

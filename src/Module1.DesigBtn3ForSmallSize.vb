@@ -21,7 +21,6 @@ Partial Module Module1
                 AnyString = ActiveDba(1, MainSize, x - 1)
                 If Not A = "0" And AnyString = "0" Then
                     LowerLimit = x - 2
-                    A = A
 
                 End If
             Next x

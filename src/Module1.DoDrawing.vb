@@ -201,8 +201,6 @@ Partial Module Module1
                             TempString = DesTemp
                             If TempSign = "C" Then
                                 DesTemp = DesTemp * 1.8 + 32
-                            Else
-                                DesTemp = DesTemp
                             End If
 
                             X11 = 0 'Pt Temp

@@ -74,7 +74,6 @@ Partial Module Module1
             ' After n lines c is n + 1, so the count is n, and it includes the header row.
             QtyGetEmailAddr = c - 1
         Catch
-            A = A
             QtyGetEmailAddr = c - 1
         End Try
     End Sub

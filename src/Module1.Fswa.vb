@@ -2,8 +2,6 @@ Partial Module Module1
 
     Sub Fswa1()
         Try
-            PipeReducedSize = PipeReducedSize
-            PipeNominalBore2 = PipeNominalBore2
             SubTab = "Fswa1a"
             TabbCount = 1
             TabbQty = 3
@@ -90,8 +88,6 @@ Partial Module Module1
     End Sub
     Sub Fswa2()
         Try
-            PipeReducedSize = PipeReducedSize
-            PipeNominalBore = PipeNominalBore
             SubTab = "Fswa2a"
             TabbCount = 2
             TabbQty = 3
@@ -264,7 +260,6 @@ Partial Module Module1
         Dim j As Integer
         Try
 
-            PipeNominalBore2 = PipeNominalBore2
             For j = MinMainSize To LineQtyDbase1
                 ' Takes the first row from MinMainSize whose nominal bore (ListCol) and reduced
                 ' size (ListCol + 2) both match. If no row matches, row MainSize is shown exactly
@@ -315,8 +310,6 @@ Partial Module Module1
                     ActiveDba(1, MainSize, 25) = "Threaded End"
                     ActiveDba(1, MainSize, 26) = "Bevel End"
                     Exit For
-                Else
-                    A = A
                 End If
             Next j
 
@@ -349,7 +342,6 @@ Partial Module Module1
         Dim j As Integer
         Try
 
-            PipeNominalBore2 = PipeNominalBore2
             For j = MinMainSize To LineQtyDbase1
                 If ActiveDba(1, j, ListCol) = PipeNominalBore2 And ActiveDba(1, j, ListCol + 2) = PipeReducedSize Then
                     If Sch = "40" Or Sch = "STD" Then
@@ -390,8 +382,6 @@ Partial Module Module1
                     ActiveDba(1, MainSize, 25) = "Threaded End"
                     ActiveDba(1, MainSize, 26) = "Bevel End"
                     Exit For
-                Else
-                    A = A
                 End If
             Next j
 

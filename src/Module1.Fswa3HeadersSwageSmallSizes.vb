@@ -52,7 +52,6 @@ Partial Module Module1
         Dim crb As Object
         Dim i As Integer
         Try
-            PipeReducedSize = PipeReducedSize
             LoadDataBase1()
             ssc = 0
             For crb = 1 To LineQtyDbase1 Step 1
@@ -64,7 +63,6 @@ Partial Module Module1
                         ReducedSize(ssc) = ActiveDba(1, crb, ListCol + 2)
                         AnyString = ActiveDba(1, crb, ListCol + 2)
                         AnyString2 = ReducedSize(ssc)
-                        A = A
                     End If
                 End If
             Next

@@ -150,7 +150,6 @@ Partial Module Module1
             If Sch = "XXS" Then
                 ScheduleIndex = 18
             End If
-            PipeNominalBore = PipeNominalBore
             ' Only the exact text "Inches" selects the NPS label, and any other setting selects
             ' DN. Exactly one of the two labels is always empty.
             If ListUnits = "Inches" Then
@@ -160,7 +159,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
         Catch
             ' Any exception stops loading at that point. Fields read so far hold this tab's
             ' values, and the rest keep whatever the previous load left. ActiveSub is set to the
@@ -304,7 +302,6 @@ Partial Module Module1
             If Sch = "XXS" Then
                 ScheduleIndex = 18
             End If
-            PipeNominalBore = PipeNominalBore
             ' Only the exact text "Inches" gives NPS, and any other setting gives DN.
             If ListUnits = "Inches" Then
                 NPS = "NPS"
@@ -313,7 +310,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
         Catch
             ' As in LoadSettingsSrra, a failure stops loading, and the remaining fields keep their
             ' values from the previous load.

@@ -256,7 +256,6 @@ Partial Module Module1
                 ScheduleIndex = 18
             End If
 
-            PipeNominalBore = PipeNominalBore
 
             ' Only the exact text "Inches" shows the NPS label. Any other ListUnits, including
             ' empty, shows DN.
@@ -268,7 +267,6 @@ Partial Module Module1
                 DN = "DN"
             End If
 
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ' Any exception jumps straight here and skips the index and label steps, so those keep

@@ -98,7 +98,6 @@ Partial Module Module1
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
 
-            PipeNominalBore = PipeNominalBore
             ' ListUnits is not read from the registry here and must be set before this runs. Any
             ' value other than "Inches", including empty, selects the DN label.
             If ListUnits = "Inches" Then
@@ -108,7 +107,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ' ActiveSub is set from ActiveTab before ErrorCatch is called.
@@ -195,7 +193,6 @@ Partial Module Module1
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
 
-            PipeNominalBore = PipeNominalBore
             ' ListUnits comes from outside this routine. Any value other than "Inches" selects the
             ' DN label.
             If ListUnits = "Inches" Then
@@ -205,7 +202,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ActiveSub = ActiveTab

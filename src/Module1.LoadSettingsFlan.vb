@@ -116,7 +116,6 @@ Partial Module Module1
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
 
-            PipeNominalBore = PipeNominalBore
 
             'checks Units
             If ListUnits = "Inches" Then
@@ -128,7 +127,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ' An exception at any step skips the rest, including defaults and index values, which

@@ -149,7 +149,6 @@ Partial Module Module1
                 ScheduleIndex = 18
             End If
 
-            PipeNominalBore = PipeNominalBore
             ' ListUnits is not read in this method, so it must already be set. Any value other
             ' than "Inches" counts as metric. Exactly one of NPS and DN ends up non-empty.
             If ListUnits = "Inches" Then
@@ -159,7 +158,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
 
         Catch ex As Exception
 

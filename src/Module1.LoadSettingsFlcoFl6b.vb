@@ -85,11 +85,9 @@ Partial Module Module1
             If Sch = "140" Then ScheduleIndex = 16
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
-            PipeNominalBore = PipeNominalBore
             ' Only the exact text "Inches" selects the NPS label. Any other ListUnits, including
             ' an empty one, selects DN, and exactly one of the two labels is left non-empty.
             If ListUnits = "Inches" Then NPS = "NPS" : DN = "" Else NPS = "" : DN = "DN"
-            PipeNominalBore = PipeNominalBore
         Catch
             ' Any failure lands here, such as a stored value that cannot convert to its field's
             ' type or a number too large for an Integer. Fields read before the failure keep their
@@ -165,9 +163,7 @@ Partial Module Module1
             If Sch = "140" Then ScheduleIndex = 16
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
-            PipeNominalBore = PipeNominalBore
             If ListUnits = "Inches" Then NPS = "NPS" : DN = "" Else NPS = "" : DN = "DN"
-            PipeNominalBore = PipeNominalBore
         Catch
             ActiveSub = ActiveTab
             ErrorCatch()

@@ -170,7 +170,6 @@ Partial Module Module1
             If Sch = "XXS" Then
                 ScheduleIndex = 18
             End If
-            PipeNominalBore = PipeNominalBore
             ' Only one of the two size prefixes is ever non-empty, so a label built from both
             ' shows either NPS or DN.
             If ListUnits = "Inches" Then
@@ -180,7 +179,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
         Catch ex As Exception
             ' Records the tab that was open when the error happened. Fields read before the
             ' failure keep their new values.

@@ -139,7 +139,6 @@ Partial Module Module1
             If Sch = "XXS" Then
                 ScheduleIndex = 18
             End If
-            PipeNominalBore = PipeNominalBore
 
             ' ListUnits is not read here, so it must be set before this call. Any value other than
             ' "Inches", including an empty one, picks the metric label. Exactly one of NPS and DN
@@ -151,7 +150,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
         Catch
             ' ActiveSub is set before ErrorCatch runs, so it holds the current tab at that moment.
             ' If a read throws partway through, every field after it keeps its value from the
@@ -291,7 +289,6 @@ Partial Module Module1
             If Sch = "XXS" Then
                 ScheduleIndex = 18
             End If
-            PipeNominalBore = PipeNominalBore
 
             ' Same label rule as LoadSettingsFlhb, driven by ListUnits set elsewhere.
             If ListUnits = "Inches" Then
@@ -301,7 +298,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
         Catch
             ' As in LoadSettingsFlhb, a failure partway through leaves the later fields and all
             ' indexes from the previous load.

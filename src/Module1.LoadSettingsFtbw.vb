@@ -91,7 +91,6 @@ Partial Module Module1
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
 
-            PipeNominalBore = PipeNominalBore
 
             ' Exactly one of NPS and DN ends up non-empty. Any ListUnits other than "Inches",
             ' including empty, gives the DN label.
@@ -103,7 +102,6 @@ Partial Module Module1
                 DN = "DN"
             End If
 
-            PipeNominalBore = PipeNominalBore
         Catch
             ' ActiveSub is set before ErrorCatch is called. A failure part way through leaves the
             ' fields read so far updated and the rest at their previous values.

@@ -144,7 +144,6 @@ Partial Module Module1
             If Sch = ("160") Then ScheduleIndex = 17
             If Sch = ("XXS") Then ScheduleIndex = 18
             'REMOVE DN IF REQUIRED
-            PipeNominalBore = PipeNominalBore
             ' The match is exact and case-sensitive, so any other value, including an empty one,
             ' gives DN labels. Exactly one of NPS and DN is non-empty.
             If ListUnits = ("Inches") Then
@@ -154,7 +153,6 @@ Partial Module Module1
                 NPS = ("")
                 DN = ("DN")
             End If
-            PipeNominalBore = PipeNominalBore
         Catch
             ' Records the active tab before ErrorCatch runs. Steps after the failing line are
             ' skipped, so later fields and indices keep their previous values.

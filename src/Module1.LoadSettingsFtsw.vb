@@ -136,7 +136,6 @@ Partial Module Module1
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
 
-            PipeNominalBore = PipeNominalBore
             ' ListUnits is not read from the registry here. Any value other than "Inches" selects
             ' the DN label.
             If ListUnits = "Inches" Then
@@ -144,7 +143,6 @@ Partial Module Module1
             Else
                 NPS = "" : DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ' ActiveSub is set to the tab that was opening before ErrorCatch runs. Values read

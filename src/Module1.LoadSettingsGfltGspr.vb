@@ -143,7 +143,6 @@ Partial Module Module1
             If Sch = "XXS" Then
                 ScheduleIndex = 18
             End If
-            PipeNominalBore = PipeNominalBore
             ' Only the exact string "Inches" selects the NPS label. Any other value, including an
             ' unset ListUnits, selects DN.
             If ListUnits = "Inches" Then
@@ -153,7 +152,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
         Catch
             ActiveSub = ActiveTab
             ErrorCatch()
@@ -290,7 +288,6 @@ Partial Module Module1
                 ScheduleIndex = 18
             End If
 
-            PipeNominalBore = PipeNominalBore
             If ListUnits = "Inches" Then
                 NPS = "NPS"
                 DN = ""
@@ -298,7 +295,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ' A failure here keeps the values read before it and skips the index mapping.

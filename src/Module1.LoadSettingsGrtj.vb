@@ -137,7 +137,6 @@ Partial Module Module1
                 ScheduleIndex = 18
             End If
 
-            PipeNominalBore = PipeNominalBore
             ' ListUnits is not read here, so it must be set before this call. Exactly one of NPS
             ' and DN ends up non-empty, and any value other than "Inches" selects DN.
             If ListUnits = "Inches" Then
@@ -147,7 +146,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
         Catch
             ActiveSub = ActiveTab
             ErrorCatch()

@@ -183,7 +183,6 @@ Partial Module Module1
                 ScheduleIndex = 18
             End If
 
-            PipeNominalBore = PipeNominalBore
 
             ' ListUnits is not loaded here and must be set before this call. Exactly one of NPS
             ' and DN ends up non-empty, and any value other than "Inches" picks DN.
@@ -195,7 +194,6 @@ Partial Module Module1
                 DN = "DN"
             End If
 
-            PipeNominalBore = PipeNominalBore
 
 
         Catch
@@ -366,7 +364,6 @@ Partial Module Module1
                 ScheduleIndex = 18
             End If
 
-            PipeNominalBore = PipeNominalBore
 
             ' ListUnits must already be set by the caller; anything other than "Inches" selects
             ' the DN label.
@@ -378,7 +375,6 @@ Partial Module Module1
                 DN = "DN"
             End If
 
-            PipeNominalBore = PipeNominalBore
 
 
         Catch

@@ -102,7 +102,6 @@ Partial Module Module1
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
 
-            PipeNominalBore = PipeNominalBore
 
             ' Any unit setting other than "Inches", including an empty one, selects the metric DN
             ' label.
@@ -114,7 +113,6 @@ Partial Module Module1
                 DN = "DN"
             End If
 
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ' Any failure above skips all later steps. The index and label globals then keep
@@ -203,7 +201,6 @@ Partial Module Module1
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
 
-            PipeNominalBore = PipeNominalBore
 
             ' Any unit setting other than "Inches", including an empty one, selects the metric DN
             ' label.
@@ -215,7 +212,6 @@ Partial Module Module1
                 DN = "DN"
             End If
 
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ' Any failure above skips all later steps. The index and label globals then keep

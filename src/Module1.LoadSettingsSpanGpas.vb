@@ -139,7 +139,6 @@ Partial Module Module1
                 ScheduleIndex = 18
             End If
 
-            PipeNominalBore = PipeNominalBore
             ' ListUnits is not read in this sub, so it must be set before the call. Any value
             ' other than "Inches" gives the DN label. Exactly one of NPS and DN is non-empty
             ' afterwards.
@@ -151,7 +150,6 @@ Partial Module Module1
                 DN = "DN"
             End If
 
-            PipeNominalBore = PipeNominalBore
         Catch
             ' Any failed read jumps here. Fields already read keep their new values, later ones
             ' keep their old ones, and the index mapping is skipped.
@@ -292,7 +290,6 @@ Partial Module Module1
                 ScheduleIndex = 18
             End If
 
-            PipeNominalBore = PipeNominalBore
             ' ListUnits must already be set. Anything other than "Inches" selects the DN label.
             If ListUnits = "Inches" Then
                 NPS = "NPS"
@@ -302,7 +299,6 @@ Partial Module Module1
                 DN = "DN"
             End If
 
-            PipeNominalBore = PipeNominalBore
         Catch
             ' Fields read before the failure keep their new values, and the index mapping is
             ' skipped.

@@ -177,7 +177,6 @@ Partial Module Module1
             End If
 
             'Main
-            PipeNominalBore = PipeNominalBore
 
             ' ListUnits is not read in this sub, so it must be set before the call. Any value
             ' other than exactly "Inches", empty included, picks the metric label, and one of NPS
@@ -194,7 +193,6 @@ Partial Module Module1
             End If
 
 
-            PipeNominalBore = PipeNominalBore
         Catch
             ' The active tab is recorded before the error is reported. Globals read before the
             ' failing step keep their new values, and the rest keep those from an earlier load.
@@ -346,7 +344,6 @@ Partial Module Module1
             End If
 
             'Main
-            PipeNominalBore = PipeNominalBore
 
             If ListUnits = "Inches" Then
                 'Main
@@ -360,7 +357,6 @@ Partial Module Module1
             End If
 
 
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ActiveSub = ActiveTab

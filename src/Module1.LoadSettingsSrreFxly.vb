@@ -93,7 +93,6 @@ Partial Module Module1
             If Sch = "140" Then ScheduleIndex = 16
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
-            PipeNominalBore = PipeNominalBore
             ' ListUnits is not read in this method, so its current value is used. Only exactly
             ' "Inches" gives the NPS prefix; any other value, including empty, gives DN. Exactly
             ' one of NPS and DN is non-empty afterwards.
@@ -104,7 +103,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
         Catch ex As Exception
             ' Fields assigned before the failing line keep their new values, and the rest keep
             ' their old ones.
@@ -186,7 +184,6 @@ Partial Module Module1
             If Sch = "140" Then ScheduleIndex = 16
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
-            PipeNominalBore = PipeNominalBore
             If ListUnits = "Inches" Then
                 NPS = "NPS"
                 DN = ""
@@ -194,7 +191,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
         Catch ex As Exception
             ActiveSub = ActiveTab
             ErrorCatch()

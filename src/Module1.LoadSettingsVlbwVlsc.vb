@@ -100,7 +100,6 @@ Partial Module Module1
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
 
-            PipeNominalBore = PipeNominalBore
 
             ' ListUnits is not read from this key. Exactly one of NPS and DN ends up non-empty.
             ' Any value other than "Inches", including empty, selects DN.
@@ -112,7 +111,6 @@ Partial Module Module1
                 DN = "DN"
             End If
 
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ActiveSub = ActiveTab
@@ -195,7 +193,6 @@ Partial Module Module1
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
 
-            PipeNominalBore = PipeNominalBore
 
             If ListUnits = "Inches" Then
                 NPS = "NPS"
@@ -205,7 +202,6 @@ Partial Module Module1
                 DN = "DN"
             End If
 
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ActiveSub = ActiveTab

@@ -98,7 +98,6 @@ Partial Module Module1
             If Sch = "160" Then ScheduleIndex = 17
             If Sch = "XXS" Then ScheduleIndex = 18
 
-            PipeNominalBore = PipeNominalBore
 
             ' ListUnits is not read in this routine. Any value other than "Inches" selects the DN
             ' prefix, and exactly one of NPS or DN is non-empty.
@@ -110,7 +109,6 @@ Partial Module Module1
                 DN = "DN"
             End If
 
-            PipeNominalBore = PipeNominalBore
 
         Catch
             ' Any failure lands here, for example a number too large for Int32 or a registry value

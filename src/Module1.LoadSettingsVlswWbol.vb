@@ -160,7 +160,6 @@ Partial Module Module1
             If Sch = "XXS" Then
                 ScheduleIndex = 18
             End If
-            PipeNominalBore = PipeNominalBore
             ' ListUnits is not read here, so it must already be set when this runs. Only the exact
             ' text "Inches" selects the NPS label. Any other value, including empty, selects DN.
             If ListUnits = "Inches" Then
@@ -170,7 +169,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
         Catch
             ' Any exception in the block ends the load at that point. Fields read before the
             ' failure keep their new values, and the rest keep their old ones. ActiveSub is set to
@@ -307,7 +305,6 @@ Partial Module Module1
             If Sch = "XXS" Then
                 ScheduleIndex = 18
             End If
-            PipeNominalBore = PipeNominalBore
             ' ListUnits must already be set. Only "Inches" gives the NPS label, and every other
             ' value gives DN.
             If ListUnits = "Inches" Then
@@ -317,7 +314,6 @@ Partial Module Module1
                 NPS = ""
                 DN = "DN"
             End If
-            PipeNominalBore = PipeNominalBore
         Catch
             ' A failure partway through leaves a mix of new and earlier values in the shared
             ' fields.

@@ -131,8 +131,6 @@ Partial Module Module1
                     ActiveDba(1, MainSize, 9) = Val(ActiveDba(1, i, 3)) / 2
                     ActiveDba(1, MainSize, 10) = AnyInt
                     Exit For
-                Else
-                    A = A
                 End If
             Next i
             frmCyvibex.Label1.Text = DN & ActiveDba(1, MainSize, ListCol) & ListUnitsSign & NPS & " Pipe x " & ActiveDba(1, MainSize, 4) & Inchsign & " Wall Thickness"

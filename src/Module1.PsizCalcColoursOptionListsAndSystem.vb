@@ -335,7 +335,6 @@ Partial Module Module1
 
             End If
         Catch
-            A = A
         End Try
 
     End Sub

@@ -58,7 +58,6 @@ Partial Module Module1
             ' Extract the variables from the appropriate chart temperature/pressure table 
             '
             LoadPwalTempPressChart()
-            A = A
 
             ' Rows 1 and 2 are never read as data. Row 3 serves only as the lower bracket, so the
             ' first interval tried is rows 3 to 4. If no row reaches the temperature,

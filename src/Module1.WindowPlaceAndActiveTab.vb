@@ -186,7 +186,6 @@ Partial Module Module1
 
     Public Sub LoadActiveTab()
         Try
-            ActiveTab = ActiveTab
             ActiveTab = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\Tabs", "ActiveTab", "")
 
             ' A missing key gives Nothing, and in Visual Basic that compares equal to "", so both

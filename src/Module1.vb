@@ -640,7 +640,6 @@ Partial Module Module1
             Catch
                 ' A missing or unreadable file is swallowed here. InputKeyCode then keeps whatever
                 ' value it already had.
-                A = A
             End Try
         Catch ex As Exception
             ActiveSub = "LoadNetLicLicense"
