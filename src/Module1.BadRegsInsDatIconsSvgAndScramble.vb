@@ -71,8 +71,8 @@ Partial Module Module1
 
                 Do While fs.Peek > -1
 
-                    something = fs.ReadLine
-                    InsDat2 = something
+                    FileLine = fs.ReadLine
+                    InsDat2 = FileLine
                     c = c + 1
                 Loop
 
@@ -136,12 +136,12 @@ Partial Module Module1
         Using sr As New StreamReader("C:\Active\zpl\Software_Development\B4A\25 - csvs\" & Mid(ActiveTab, 1, 4) & "\" & ActiveTab & ".dxf")
 
             Do While sr.Peek() > -1
-                something = sr.ReadLine()
-                something2 = something.Split(",")
-                If something2.Length < 6 Then Continue Do
+                FileLine = sr.ReadLine()
+                LineFields = FileLine.Split(",")
+                If LineFields.Length < 6 Then Continue Do
                 For l = 0 To 5
-                    Data(c, l + 1) = something2(l)
-                    AnyInt = something2(l)
+                    Data(c, l + 1) = LineFields(l)
+                    AnyInt = LineFields(l)
                 Next l
 
                 c = c + 1

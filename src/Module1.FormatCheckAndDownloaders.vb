@@ -58,15 +58,15 @@ Partial Module Module1
             c = 1
             Using MyFile As New StreamReader("C:\ProgramData\Belmenex\GetEmailAddr.csv")
                 Do While MyFile.Peek > -1
-                    something = MyFile.ReadLine
-                    something = something.Replace("?", "")
-                    something2 = something.Split(","c)
+                    FileLine = MyFile.ReadLine
+                    FileLine = FileLine.Replace("?", "")
+                    LineFields = FileLine.Split(","c)
                     ColCount = 4
                     For col = 0 To ColCount - 1
                         ' DataGetEmailAddr must already be sized for every line and for column
                         ' index 4. A line with fewer than four fields throws, and the Catch then
                         ' sets QtyGetEmailAddr to the lines fully read before it.
-                        DataGetEmailAddr(c, col + 1) = something2(col)
+                        DataGetEmailAddr(c, col + 1) = LineFields(col)
                     Next col
                     c = c + 1
                 Loop
@@ -94,14 +94,14 @@ Partial Module Module1
             c = 1
             Using MyFile As New StreamReader("C:\ProgramData\Belmenex\Downloaders.csv")
                 Do While MyFile.Peek > -1
-                    something = MyFile.ReadLine
-                    something2 = something.Split(","c)
+                    FileLine = MyFile.ReadLine
+                    LineFields = FileLine.Split(","c)
                     ColCount = 9
                     For col = 0 To ColCount - 1
-                        AnyString = something2(col)
+                        AnyString = LineFields(col)
                         ' DataDownloaders needs column index 9. Column 8 is matched against
                         ' MyRemoteAddr, and columns 2 to 6 give the user's details.
-                        DataDownloaders(c, col + 1) = something2(col)
+                        DataDownloaders(c, col + 1) = LineFields(col)
                     Next col
                     c = c + 1
                 Loop
@@ -229,10 +229,10 @@ Partial Module Module1
             c = 1
             Using MyFile As New StreamReader("C:\Users\" & UserName & "\AppData\Br14.html")
                 Do While MyFile.Peek > -1
-                    something = MyFile.ReadLine
+                    FileLine = MyFile.ReadLine
                     ' Every line becomes one entry, starting at index 1. BadReg must be sized
                     ' beforehand, and an overflow skips both the count and the delete.
-                    BadReg(c) = something
+                    BadReg(c) = FileLine
                     c = c + 1
                 Loop
             End Using

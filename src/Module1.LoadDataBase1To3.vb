@@ -21,19 +21,19 @@ Partial Module Module1
             Using aReader As New System.IO.StreamReader("DataBase\" + DataFolder1 + "\" + DataBaseName1 + ".csv")
                 With aReader
                     Do While .Peek > -1
-                        something = .ReadLine
+                        FileLine = .ReadLine
                         ' Fields are split on every comma with no quoting, so a value must not
                         ' contain a comma.
-                        something2 = something.Split(",")
+                        LineFields = FileLine.Split(",")
 
                         If c = 1 Then
-                            ColCount = something2(0)
+                            ColCount = LineFields(0)
                         End If
 
                         ' Every line must have at least ColCount fields. A shorter line raises an
                         ' exception, and the load ends in the Catch with LineQtyDbase1 unchanged.
                         For b = 0 To ColCount - 1 Step 1
-                            ActiveDba(1, c, b + 1) = something2(b)
+                            ActiveDba(1, c, b + 1) = LineFields(b)
                         Next b
                         c = c + 1
                     Loop
@@ -193,15 +193,15 @@ Partial Module Module1
             Using aReader As New System.IO.StreamReader("DataBase\" + DataFolder2 + "\" + DataBaseName2 + ".csv")
                 With aReader
                     Do While .Peek > -1
-                        something = .ReadLine
-                        something2 = something.Split(",")
+                        FileLine = .ReadLine
+                        LineFields = FileLine.Split(",")
 
                         If c = 1 Then
-                            ColCount = something2(0)
+                            ColCount = LineFields(0)
                         End If
 
                         For b = 0 To ColCount - 1 Step 1
-                            ActiveDba(2, c, b + 1) = something2(b)
+                            ActiveDba(2, c, b + 1) = LineFields(b)
                             A = ActiveDba(2, c, b + 1)
                         Next b
                         c = c + 1
@@ -277,15 +277,15 @@ Partial Module Module1
             Using aReader As New System.IO.StreamReader("DataBase\" + DataFolder3 + "\" + DataBaseName3 + ".csv")
                 With aReader
                     Do While .Peek > -1
-                        something = .ReadLine
-                        something2 = something.Split(",")
+                        FileLine = .ReadLine
+                        LineFields = FileLine.Split(",")
 
                         If c = 1 Then
-                            ColCount = something2(0)
+                            ColCount = LineFields(0)
                         End If
 
                         For b = 0 To ColCount - 1 Step 1
-                            ActiveDba(3, c, b + 1) = something2(b)
+                            ActiveDba(3, c, b + 1) = LineFields(b)
                         Next b
                         c = c + 1
                     Loop

@@ -13,17 +13,17 @@ Partial Module Module1
             ' current working directory.
             Using reader As IO.StreamReader = New IO.StreamReader("DataBase\" & DataFolder4 & "\" & DataBaseName4 & ".csv")
                 Do While reader.Peek > -1
-                    something = reader.ReadLine
+                    FileLine = reader.ReadLine
                     ' The split is on plain commas with no handling of quotes, so a field that
                     ' contains a comma spreads over two cells.
-                    something2 = something.Split(",")
+                    LineFields = FileLine.Split(",")
                     ' The first field of the first line gives the column count used for every row.
                     ' A later row with fewer fields throws, and the Catch handles it.
-                    If c = 1 Then ColCount = something2(0)
+                    If c = 1 Then ColCount = LineFields(0)
                     For a = 0 To ColCount - 1
                         ' Rows and columns are stored from index 1. Slot 4 of the first dimension
                         ' belongs to this loader.
-                        ActiveDba(4, c, a + 1) = something2(a)
+                        ActiveDba(4, c, a + 1) = LineFields(a)
                     Next
                     c = c + 1
                 Loop

@@ -267,13 +267,13 @@ Partial Module Module1
             c = 1
             Using sr2 As StreamReader = New StreamReader("DataBase\" & DataFolder1 & "\ConverterList.csv")
                 Do While sr2.Peek() > -1
-                    something = sr2.ReadLine
+                    FileLine = sr2.ReadLine
                     ' Each line needs at least two comma-separated fields; a shorter line throws
                     ' and ends up in ErrorCatch. Extra fields are ignored.
-                    something2 = something.Split(","c)
+                    LineFields = FileLine.Split(","c)
                     Dim k As Integer
                     For k = 0 To 1
-                        ConterterValue(c, k + 1) = something2(k)
+                        ConterterValue(c, k + 1) = LineFields(k)
                     Next
                     c = c + 1
                 Loop
@@ -290,11 +290,11 @@ Partial Module Module1
             c = 1
             Using sr2 As StreamReader = New StreamReader("DataBase\" & DataFolder1 & "\WallThicknessConverter.csv")
                 Do While sr2.Peek() > -1
-                    something = sr2.ReadLine
-                    something2 = something.Split(","c)
+                    FileLine = sr2.ReadLine
+                    LineFields = FileLine.Split(","c)
                     Dim k As Integer
                     For k = 0 To 1
-                        ConterterValue(c, k + 1) = something2(k)
+                        ConterterValue(c, k + 1) = LineFields(k)
                     Next
                     c = c + 1
                 Loop

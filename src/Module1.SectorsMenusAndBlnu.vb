@@ -29,14 +29,14 @@ Partial Module Module1
                 ' indexed by file line number, so names land at odd indexes and quantities at even
                 ' ones. Both arrays must already hold as many slots as the file has lines.
                 Do While reader.Peek() > -1
-                    something = reader.ReadLine()
+                    FileLine = reader.ReadLine()
                     If Any_x = 1 Then
-                        Sector(c) = something
+                        Sector(c) = FileLine
                     End If
                     If Any_x = 2 Then
                         ' The line is converted implicitly from String to Integer. A non-numeric
                         ' quantity line throws and ends the load through the Catch block.
-                        DbaseQty(c) = something
+                        DbaseQty(c) = FileLine
                     End If
                     c = c + 1
                     Any_x = Any_x + 1

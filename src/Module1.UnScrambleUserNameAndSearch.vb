@@ -147,15 +147,15 @@ Partial Module Module1
             ' The relative path is resolved against the current working directory.
             Using SR As New IO.StreamReader("Database\Gensets\SearchFile.csv")
                 Do While SR.Peek() > -1
-                    something = SR.ReadLine()
-                    something2 = something.Split(","c)
+                    FileLine = SR.ReadLine()
+                    LineFields = FileLine.Split(","c)
                     ColCount = 6
                     For col = 0 To ColCount - 1
-                        A = something2(col)
+                        A = LineFields(col)
                         ' Only the first six fields are kept, in columns 1 to 6. A line with fewer
                         ' than six fields throws here, so loading stops, and SearchFileQty keeps
                         ' its earlier value because it is set only after the loop.
-                        SearchRef(c, col + 1) = something2(col)
+                        SearchRef(c, col + 1) = LineFields(col)
                     Next col
                     c = c + 1
                 Loop

@@ -34,8 +34,8 @@ Partial Module Module1
     Public TempString As String
     Public Units As String
     Public ColCount As Object
-    Public something As String
-    Public something2() As String
+    Public FileLine As String
+    Public LineFields() As String
     Public c As Object
 
     'Pressure Wall Calculation Module
@@ -128,14 +128,14 @@ Partial Module Module1
             ' the read stops in the Catch with TempPressQty unchanged.
             Using file As StreamReader = New StreamReader("Database\Pwal\" + Material + ".csv")
                 Do While file.Peek > -1
-                    something = file.ReadLine
-                    something2 = something.Split(",")
+                    FileLine = file.ReadLine
+                    LineFields = FileLine.Split(",")
                     ColCount = 2
                     For intA As Object = 0 To ColCount - 1
-                        A = something2(intA)
+                        A = LineFields(intA)
                         ' Column 1 is temperature and column 2 is stress in thousands. Rows start
                         ' at index 1, so TempPress must be sized for the longest file.
-                        TempPress(c, (intA + 1)) = something2(intA)
+                        TempPress(c, (intA + 1)) = LineFields(intA)
                     Next
                     c = c + 1
                 Loop
@@ -238,12 +238,12 @@ Partial Module Module1
             ' line must have at least 13 fields.
             Using file As StreamReader = New StreamReader("Database\Pipe\PIPE_Imperial_" + iSch(xxc) + ".csv")
                 Do While file.Peek > -1
-                    something = file.ReadLine
-                    something2 = something.Split(",")
+                    FileLine = file.ReadLine
+                    LineFields = FileLine.Split(",")
                     ColCount = 13
                     For intA As Object = 0 To ColCount - 1
-                        A = something2(intA)
-                        PwallCyviBex(c, (intA + 1)) = something2(intA)
+                        A = LineFields(intA)
+                        PwallCyviBex(c, (intA + 1)) = LineFields(intA)
                     Next
                     c = c + 1
                 Loop
