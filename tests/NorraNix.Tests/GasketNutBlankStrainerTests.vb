@@ -105,6 +105,10 @@ Public Class GasketNutBlankStrainerTests
         ItemSelected = 4 : Btn2Selected()
         Assert.Equal("Srra1_600", DataBaseName1)
         Assert.Equal("Weight = " & Math.Round(Cell("Srra/Srra1_600", 16, 8), 2) & "kg", Main.Label2.Text)
+        ' With sizes listed as DN, Srra4's header gives the DN size too.
+        ListUnits = "Millimeters" : SaveConfigs() : LoadConfigs()
+        ActiveTab = "Srra4" : Clicker()
+        Assert.StartsWith("DN" & ActiveDba(1, MainSize, 2) & " ", Main.Label1.Text)
     End Sub
 
     <Fact>
