@@ -18,7 +18,6 @@ Partial Module Module1
         Try
 
             GroundColor = "#404040"
-            GroundColor = "#404040"
             Btn1BaseColor = "#404040"
             Btn2BaseColor = "#404040"
             Btn3BaseColor = "#404040"
@@ -77,7 +76,6 @@ Partial Module Module1
         Try
 
             GroundColor = "#278CE1"
-            GroundColor = "#278CE1"
             Btn1BaseColor = "#55A3BA"
             Btn2BaseColor = "#55A3BA"
             Btn3BaseColor = "#55A3BA"
@@ -123,7 +121,6 @@ Partial Module Module1
     Public Sub DesigMenusForCyvibexPro()
         Try
 
-            GroundColor = "#278CE1"
             GroundColor = "#278CE1"
             Btn1BaseColor = "#278CE1"
             Btn2BaseColor = "#278CE1"

@@ -163,7 +163,6 @@ Partial Module Module1
                     LinesPwal = 1
                     LoadPipingFile() 'loads the pipe file
                     For M As Integer = 1 To LinesPwal
-                        A = PwallCyviBex(M, 2)
                         A = ActiveDba(1, MainSize, 2)
                         ' The test is strictly greater, so a schedule exactly equal to the
                         ' required wall is passed over. The pipe files hold thickness in inches in

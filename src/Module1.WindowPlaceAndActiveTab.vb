@@ -151,7 +151,6 @@ Partial Module Module1
 
     Public Sub LoadSizeAndLocation()
         Try
-            frmCyvibexTop = 0
             frmCyvibexTop = Val(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\SizeAndLocation", "Top", ""))
             frmCyvibexLeft = Val(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\SizeAndLocation", "Left", ""))
             frmCyvibexWidth = Val(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\SizeAndLocation", "Width", ""))
