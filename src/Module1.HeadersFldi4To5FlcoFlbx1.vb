@@ -29,15 +29,17 @@ Partial Module Module1
 			frmCyvibex.Label3.Text = "S/Bolts and Nuts =  " & TempString & " " & WeightSign
 			
 			
+			' The hole diameter is converted in TempString, so the stored value keeps its
+			' millimetres and a second call while Units is "Imperial" gives the same text. For
+			' example, 22 gives 0.87 each time.
+			TempString = ActiveDba(1, MainSize, 5)
 			If Units = "Imperial" Then
-				' This overwrites the stored hole diameter, so each call while Units is "Imperial"
-				' divides it by 25.4 again. For example, 22 becomes 0.87, then 0.03.
-				ActiveDba(1, MainSize, 5) = CStr(System.Math.Round(ActiveDba(1, MainSize, 5) / 25.4, 2))
+				TempString = CStr(System.Math.Round(ActiveDba(1, MainSize, 5) / 25.4, 2))
 			End If
 			' Columns 60 and 61 are rebuilt after the conversion, so the diameter text carries the
 			' converted value.
 			ActiveDba(1, MainSize, 60) = ActiveDba(1, MainSize, 6) & " Holes"
-			ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 5) & Inchsign & " Dia"
+			ActiveDba(1, MainSize, 61) = TempString & Inchsign & " Dia"
 			
 			' Label6 sits 8 pixels above the status strip, on the same row as Label7.
 			frmCyvibex.Label6.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label6.Height - 8
@@ -92,13 +94,13 @@ Partial Module Module1
 			frmCyvibex.Label3.Text = "S/Bolts and Nuts =  " & TempString & " " & WeightSign
 			
 			
+			' As in Type 12, the stored hole diameter is left in millimetres.
+			TempString = ActiveDba(1, MainSize, 5)
 			If Units = "Imperial" Then
-				' This conversion also overwrites the stored value and repeats on every Imperial
-				' call.
-				ActiveDba(1, MainSize, 5) = CStr(System.Math.Round(ActiveDba(1, MainSize, 5) / 25.4, 2))
+				TempString = CStr(System.Math.Round(ActiveDba(1, MainSize, 5) / 25.4, 2))
 			End If
 			ActiveDba(1, MainSize, 60) = ActiveDba(1, MainSize, 6) & " Holes" 'StudBolts Qty:
-			ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 5) & Inchsign & " Dia"
+			ActiveDba(1, MainSize, 61) = TempString & Inchsign & " Dia"
 			
 			frmCyvibex.Label6.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label6.Height - 8
 			TempString = CStr(System.Math.Round(Val(ActiveDba(1, MainSize, 44)) / DimFactor * 100) / 100)

@@ -171,13 +171,14 @@ Partial Module Module1
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 45)) * WeightFactor, 2)
             frmCyvibex.Label3.Text = "S/Bolts and Nuts =  " & TempString & " " & WeightSign
 
+            TempString = ActiveDba(1, MainSize, 5)
             If Units = "Imperial" Then
-                ActiveDba(1, MainSize, 5) = Math.Round((CDbl(ActiveDba(1, MainSize, 5)) / 25.4), 2)
+                TempString = Math.Round((CDbl(ActiveDba(1, MainSize, 5)) / 25.4), 2)
             End If
 
             'changed text for Imperial Hole number and drill size                   
             ActiveDba(1, MainSize, 60) = ActiveDba(1, MainSize, 6) & " Holes"
-            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 5) & Inchsign & " Dia"
+            ActiveDba(1, MainSize, 61) = TempString & Inchsign & " Dia"
 
             frmCyvibex.Label6.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label6.Height - 8
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 40)) / DimFactor * 100)) / 100
@@ -214,13 +215,14 @@ Partial Module Module1
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 46)) * WeightFactor, 2)
             frmCyvibex.Label3.Text = "S/Bolts and Nuts =  " & TempString & " " & WeightSign
 
+            TempString = ActiveDba(1, MainSize, 5)
             If Units = "Imperial" Then
-                ActiveDba(1, MainSize, 5) = Math.Round((CDbl(ActiveDba(1, MainSize, 5)) / 25.4), 2)
+                TempString = Math.Round((CDbl(ActiveDba(1, MainSize, 5)) / 25.4), 2)
             End If
 
             'changed text for Imperial Hole number and drill size               
             ActiveDba(1, MainSize, 60) = ActiveDba(1, MainSize, 6) & " Holes"
-            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 5) & Inchsign & " Dia"
+            ActiveDba(1, MainSize, 61) = TempString & Inchsign & " Dia"
 
             frmCyvibex.Label6.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label6.Height - 8
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 41)) / DimFactor * 100)) / 100
@@ -255,13 +257,14 @@ Partial Module Module1
             TempString = Math.Round(Val(ActiveDba(1, MainSize, 47)) * WeightFactor, 2)
             frmCyvibex.Label3.Text = "S/Bolts and Nuts =  " & TempString & " " & WeightSign
 
+            TempString = ActiveDba(1, MainSize, 5)
             If Units = "Imperial" Then
-                ActiveDba(1, MainSize, 5) = Math.Round((CDbl(ActiveDba(1, MainSize, 5)) / 25.4), 2)
+                TempString = Math.Round((CDbl(ActiveDba(1, MainSize, 5)) / 25.4), 2)
             End If
 
             'changed text for Imperial Hole number and drill size                   
             ActiveDba(1, MainSize, 60) = ActiveDba(1, MainSize, 6) & " Holes"
-            ActiveDba(1, MainSize, 61) = ActiveDba(1, MainSize, 5) & Inchsign & " Dia"
+            ActiveDba(1, MainSize, 61) = TempString & Inchsign & " Dia"
 
             frmCyvibex.Label6.Top = frmCyvibex.StatusStrip1.Top - frmCyvibex.Label6.Height - 8
             TempString = Math.Round((Val(ActiveDba(1, MainSize, 42)) / DimFactor * 100)) / 100
