@@ -183,9 +183,10 @@ Partial Module Module1
             Next
             ' If the current thickness is not offered for this bore, the middle entry is used
             ' instead. The Double index rounds to even: 5 entries give 2.5, which becomes 2, and 7
-            ' give 3.5, which becomes 4. With no entries, index 0 is read.
+            ' give 3.5, which becomes 4. A single entry is read at index 1, the list's first; with
+            ' no entries, index 1 holds an earlier bore's thickness, which no row of this bore has.
             If WT_Found = "No" Then
-                PipeWallThk = WThk(WThkQty / 2)
+                PipeWallThk = WThk(Math.Max(1, WThkQty / 2))
             End If
         Catch ex As Exception
             ActiveSub = ActiveTab
