@@ -103,7 +103,9 @@ Partial Module Module1
         Try
             RemoteFile = "ftp://ftp.updates.example/htdocs/01_pdp/Pilot.txt"
             LocalFile = "C:\ProgramData\Belmenex\Pilot.txt"
-            FTPDownloadFile(LocalFile, RemoteFile, "ftpuser", "FTP_PASSWORD")
+            ' The FTP login is read from the Gensets settings FtpUser and FtpPassword; the code
+            ' holds none.
+            FTPDownloadFile(LocalFile, RemoteFile, My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\Gensets", "FtpUser", ""), My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\Gensets", "FtpPassword", ""))
         Catch
         End Try
     End Sub
@@ -129,7 +131,7 @@ Partial Module Module1
             Dim baseFolder As String = Path.GetFullPath("C:\ProgramData\Belmenex\")
             LocalFile = Path.GetFullPath("C:\ProgramData\Belmenex\" + PilotExeName)
             If Not LocalFile.StartsWith(baseFolder, StringComparison.OrdinalIgnoreCase) OrElse LocalFile.Length <= baseFolder.Length Then Exit Sub
-            FTPDownloadFile(LocalFile, RemoteFile, "ftpuser", "FTP_PASSWORD")
+            FTPDownloadFile(LocalFile, RemoteFile, My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\Gensets", "FtpUser", ""), My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Belmenex\Cyvibex-Pro 14.1\Gensets", "FtpPassword", ""))
         Catch
         End Try
     End Sub
